@@ -14,7 +14,7 @@ Public Class mOByDicInterface
     Public Event QueryStatusCanged(Activite As Boolean, PIDAddress As String) Implements iInterface.iOBDInterface.QueryStatusCanged
     Private WithEvents COMPort As SerialConnection
     Public Event GetPIDCompleted(PIDAddress As String, PIDValue As String) Implements iInterface.iOBDInterface.GetPIDCompleted
-    Public Event ErrorReceived(iMethod As String, iErrorMessage As String) Implements iInterface.iOBDInterface.ErrorReceived
+    Public Event ErrorReceived(iClass As String, iMethod As String, iException As Exception) Implements iInterface.iOBDInterface.ErrorReceived
     Private _COM As New COM.COMCLass
 
 #Region "Variables"
@@ -68,7 +68,31 @@ Public Class mOByDicInterface
 
     End Function
 
+    ''' <summary>
+    ''' The typed text is hex. One byte is an adapter command; two bytes are a request, mode then
+    ''' PID, sent after adapter command 2 as every request of this class is. Replies reach
+    ''' DataReceived through SerialReadLoop.
+    ''' </summary>
     Public Function SendInput(ByVal iInput As String) As String Implements iInterface.iOBDInterface.SendInput
+
+        iInput = Replace(iInput, " ", "")
+
+        If Len(iInput) = 2 Then
+            RequestMobyMode(Convert.ToByte(iInput, 16))
+        ElseIf Len(iInput) = 4 Then
+            RequestMobyMode(2)
+
+            Do Until booFoundEnd
+                System.Windows.Forms.Application.DoEvents()
+                Threading.Thread.Sleep(1)
+            Loop
+
+            If IsBadResult(strWorkingData) Then
+                Return strWorkingData
+            End If
+
+            RequestPID(Convert.ToByte(Mid$(iInput, 1, 2), 16), Convert.ToByte(Mid$(iInput, 3, 2), 16))
+        End If
 
     End Function
 
@@ -394,7 +418,7 @@ FunctionEnd:
 
     ReadOnly Property Name As String Implements iInterface.iOBDInterface.Name
         Get
-            Return "ELM"
+            Return "mOByDic"
         End Get
     End Property
 

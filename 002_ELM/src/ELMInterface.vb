@@ -10,7 +10,7 @@ Public Class ELMInterface
     Private WithEvents COMPort As SerialConnection
     Public Event GetPIDCompleted(ByVal iResult As String, ByVal iPIDValue As String) Implements iInterface.iOBDInterface.GetPIDCompleted
     Public Event QueryStatusCanged(ByVal iQuerying As Boolean, ByVal iStatusMessage As String) Implements iInterface.iOBDInterface.QueryStatusCanged
-    Public Event ErrorReceived(ByVal iError As String) Implements iInterface.iOBDInterface.ErrorReceived
+    Public Event ErrorReceived(ByVal iClass As String, ByVal iMethod As String, ByVal iException As Exception) Implements iInterface.iOBDInterface.ErrorReceived
     Public Event DataReceived(ByVal iData As String) Implements iInterface.iOBDInterface.DataReceived
     Public Event MILStatusChanged(ByVal iMILOff As Boolean, ByVal iReadinessCode As Integer) Implements iInterface.iOBDInterface.MILStatusChanged
     Public Event ConnectionStatusChanged(ByVal iConnected As Boolean) Implements iInterface.iOBDInterface.ConnectionStatusChanged
@@ -256,7 +256,7 @@ Public Class ELMInterface
             Return False
         End Try
     End Function
-    Public Function GetTestResults() As String
+    Public Function GetTestResults() As String Implements iInterface.iOBDInterface.GetTestResults
         Try
             Dim bDataResult As String
             Dim strData As String

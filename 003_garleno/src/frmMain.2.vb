@@ -5,6 +5,11 @@ Partial Public Class frmMain
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
 #End Region
 
 End Class

@@ -13,7 +13,6 @@ Partial Public Class frmMain
 
     WithEvents OBDInterface As iOBDInterface
 
-    Private Const WM_VSCROLL As Integer = &H115
 
 
 
@@ -24,19 +23,12 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Setup the display.
     ''' </summary>
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Icon = New System.Drawing.Icon(LoadIcon("digi2.ico"))
 
-        Me.TabControl1.TabPages.Item(0) = Me.tabMain
-        Me.TabControl1.TabPages.Item(1) = Me.tabGauges
-        Me.TabControl1.TabPages.Item(2) = Me.tabCharts
-        Me.TabControl1.TabPages.Item(3) = Me.tabErrorCodes
-        Me.TabControl1.TabPages.Item(4) = Me.tabFreezeFrame
-        Me.TabControl1.TabPages.Item(5) = Me.tabDataLog
-        Me.TabControl1.TabPages.Item(6) = Me.tabSerialInterface
-        Me.TabControl1.TabPages.Item(7) = Me.tabQuarterMile
-        Me.TabControl1.TabPages.Item(8) = Me.tabDyno
+        Me.TabControl1.TabPages.Clear()
+        Me.TabControl1.TabPages.AddRange(New TabPage() {Me.tabMain, Me.tabGauges, Me.tabCharts, Me.tabErrorCodes, Me.tabFreezeFrame, Me.tabDataLog, Me.tabSerialInterface, Me.tabQuarterMile, Me.tabDyno})
 
         ' Selecting the serial tab once makes that page and its controls get created at load time,
         ' and returning to index 0 means the user still starts on the main tab.
@@ -193,7 +185,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub mnuCOMSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCOMSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCOMSettings.Click
 
         Dim frmC As New frmCOM()
 
@@ -205,7 +197,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
 
         Me.Close()
 
@@ -358,7 +350,7 @@ Partial Public Class frmMain
 #Region " Closing "
 
     Private Sub frmMain_Closing(ByVal sender As Object, _
-                                ByVal e As System.ComponentModel.CancelEventArgs)
+                                ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 
         ' This only sets the flag. The close itself is never cancelled here.
         booGarlenoClosing = True
@@ -369,7 +361,7 @@ Partial Public Class frmMain
 
 #Region " ISO Diagnostic Link Connector (OBD II) "
 
-    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
 
         Dim frmX As New frmAbout()
         frmX.Owner = Me

@@ -8,7 +8,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' File.CreateText overwrites any existing file with the same name.
     ''' </summary>
-    Private Sub btnSaveLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSaveLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveLog.Click
         'save the datalog to a text file
         Try
             Me.SaveFileDialog1.Filter = "txt files (*.txt)|*.txt"
@@ -23,7 +23,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub btnDataLogClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDataLogClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDataLogClear.Click
         Me.txtDataLog.Text = ""
     End Sub
 
@@ -63,7 +63,7 @@ Partial Public Class frmMain
     ''' The menu check mark and booDataLogOn are toggled together so that the menu always shows the
     ''' real logging state.
     ''' </summary>
-    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         'datalog on/off
         Select Case Me.MenuItem9.Checked
             Case False
@@ -284,7 +284,7 @@ Partial Public Class frmMain
     ''' The refresh flag is raised on every tab change, not only when the error-code tab is
     ''' selected.
     ''' </summary>
-    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Me.SetLoopToTab()
         Me.booRunErrorCodeRefresh = True
     End Sub
@@ -524,7 +524,7 @@ Partial Public Class frmMain
     ''' Lays the four charts out in a two by two grid that follows the form size. Chart1 stays where
     ''' it is and the others are placed relative to it.
     ''' </summary>
-    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         'resize the charts on form resize
         Dim intw As Integer, inth As Integer
         Dim intLeft As Integer, intTop As Integer

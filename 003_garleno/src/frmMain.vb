@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports iInterface.iOBDInterface
 
 
 Partial Public Class frmMain
