@@ -1,0 +1,62 @@
+''' <summary>
+''' Runs test code in an AppDomain whose entry assembly is garleno.exe, as in the running program,
+''' so the program finds its own embedded resources. The domain first runs garleno's Main from a
+''' fresh working folder: its licence check finds no licence and asks for registration, which is
+''' cancelled as a user would, so Main ends without the main window. Tests then create frmMain
+''' directly, behind the check.
+''' </summary>
+Public Class Garleno
+
+    Private Shared Domain As AppDomain
+
+    Public Shared Sub Run(ByVal Body As CrossAppDomainDelegate)
+        If Domain Is Nothing Then
+            Dim Folder As String = Environment.CurrentDirectory
+            Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "garleno-" & Guid.NewGuid().ToString("N"))).FullName
+            Domain = AppDomain.CreateDomain("garleno", Nothing, New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory})
+            Domain.DoCallBack(AddressOf CancelRegistration)
+            Domain.ExecuteAssembly(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "garleno.exe"))
+            Environment.CurrentDirectory = Folder
+        End If
+        Domain.DoCallBack(Body)
+    End Sub
+
+    Private Shared Sub CancelRegistration()
+        WhenShown(Of frmLicense)(Sub(Window) Window.btnCancel.PerformClick())
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next window of type T that opens, on that window's own thread, as a user would.
+    ''' </summary>
+    Public Shared Sub WhenShown(Of T As Form)(ByVal Answer As Action(Of T))
+        Dim Watcher As New Thread(Sub()
+                                      Do
+                                          Dim Window As T = Nothing
+                                          Try
+                                              Window = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(Shown) Shown.Visible)
+                                          Catch ex As InvalidOperationException
+                                          End Try
+                                          If Window IsNot Nothing Then
+                                              Window.BeginInvoke(Sub() Answer(Window))
+                                              Exit Do
+                                          End If
+                                          Thread.Sleep(20)
+                                      Loop
+                                  End Sub) With {.IsBackground = True}
+        Watcher.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Pumps the window's messages until the condition holds or the time runs out.
+    ''' </summary>
+    Public Shared Function WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Double = 10) As Boolean
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        Do Until Condition()
+            If Now > Until Then Return False
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+        Return True
+    End Function
+
+End Class
