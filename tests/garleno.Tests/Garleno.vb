@@ -9,7 +9,10 @@ Public Class Garleno
 
     Private Shared Domain As AppDomain
 
-    Public Shared Sub Run(ByVal Body As CrossAppDomainDelegate)
+    ''' <summary>
+    ''' Runs Body in the program's domain; Arguments reach it through Argument.
+    ''' </summary>
+    Public Shared Sub Run(ByVal Body As CrossAppDomainDelegate, ByVal ParamArray Arguments As Object())
         If Domain Is Nothing Then
             Dim Folder As String = Environment.CurrentDirectory
             Environment.CurrentDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "garleno-" & Guid.NewGuid().ToString("N"))).FullName
@@ -18,22 +21,40 @@ Public Class Garleno
             Domain.ExecuteAssembly(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "garleno.exe"))
             Environment.CurrentDirectory = Folder
         End If
-        Domain.DoCallBack(Body)
+        Domain.SetData("Arguments", Arguments)
+        Domain.SetData("Body", Body)
+        Domain.DoCallBack(AddressOf RunBody)
     End Sub
+
+    ''' <summary>
+    ''' Assertion failures are not serializable, so a failure crosses back as its text.
+    ''' </summary>
+    Private Shared Sub RunBody()
+        Try
+            CType(AppDomain.CurrentDomain.GetData("Body"), CrossAppDomainDelegate)()
+        Catch ex As Exception
+            Throw New Exception(ex.ToString())
+        End Try
+    End Sub
+
+    Public Shared Function Argument(ByVal Index As Integer) As Object
+        Return CType(AppDomain.CurrentDomain.GetData("Arguments"), Object())(Index)
+    End Function
 
     Private Shared Sub CancelRegistration()
         WhenShown(Of frmLicense)(Sub(Window) Window.btnCancel.PerformClick())
     End Sub
 
     ''' <summary>
-    ''' Answers the next window of type T that opens, on that window's own thread, as a user would.
+    ''' Answers the next window of type T (with the given title, if one is given) that opens, on
+    ''' that window's own thread, as a user would.
     ''' </summary>
-    Public Shared Sub WhenShown(Of T As Form)(ByVal Answer As Action(Of T))
+    Public Shared Sub WhenShown(Of T As Form)(ByVal Answer As Action(Of T), Optional ByVal Title As String = Nothing)
         Dim Watcher As New Thread(Sub()
                                       Do
                                           Dim Window As T = Nothing
                                           Try
-                                              Window = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(Shown) Shown.Visible)
+                                              Window = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(Shown) Shown.Visible AndAlso (Title Is Nothing OrElse Shown.Text = Title))
                                           Catch ex As InvalidOperationException
                                           End Try
                                           If Window IsNot Nothing Then
@@ -45,6 +66,13 @@ Public Class Garleno
                                   End Sub) With {.IsBackground = True}
         Watcher.Start()
     End Sub
+
+    ''' <summary>
+    ''' Every control on a window, nested ones included.
+    ''' </summary>
+    Public Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(Child) {Child}.Concat(AllControls(Child)))
+    End Function
 
     ''' <summary>
     ''' Pumps the window's messages until the condition holds or the time runs out.
