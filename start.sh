@@ -16,4 +16,4 @@ trap 'kill $sim_pid $socat_pid 2>/dev/null || true' EXIT
 while [ ! -e COM1 ] || [ ! -e obd.pty ]; do sleep 0.1; done
 mono "$sim" obd.pty "$kind" &
 sim_pid=$!
-MONO_IOMAP=all mono garleno.exe
+FONTCONFIG_FILE=$out/fonts.conf MONO_IOMAP=all mono garleno.exe

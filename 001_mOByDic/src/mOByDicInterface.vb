@@ -138,11 +138,11 @@ Public Class mOByDicInterface
             If COMPort.IsOpen = False Then InitializeCom()
 
             ' The reply fields are cleared before the write so a reply cannot be decoded and
-            ' flagged before they are reset. WriteTime starts the timeout window the reader
-            ' checks.
+            ' flagged before they are reset. WriteTime, set before the flag, starts the timeout
+            ' window the reader checks.
             strWorkingData = ""
-            booFoundEnd = False
             WriteTime = Now
+            booFoundEnd = False
             iData(0) = SystemCode
             ' Discards unread bytes so a late reply to an earlier request is not taken for this
             ' one.
@@ -169,8 +169,8 @@ Public Class mOByDicInterface
         If COMPort.IsOpen = False Then InitializeCom()
 
         strWorkingData = ""
-        booFoundEnd = False
         WriteTime = Now
+        booFoundEnd = False
         iData(0) = Mode
         iData(1) = PID
         COMPort.ReadToEnd()

@@ -59,10 +59,10 @@ Public Class ELMInterface
         End If
         strWorkingData = ""
         ' The buffer and the flag are cleared before the write so the reader cannot match a prompt
-        ' left from the previous reply. WriteTime is set here so the timeout counts from this
-        ' send.
-        booFoundEnd = False
+        ' left from the previous reply. WriteTime is set first so the timeout counts from this
+        ' send, never from an earlier one.
         WriteTime = Now
+        booFoundEnd = False
         ' Commands go out in upper case, and the carriage return ends the command line.
         COMPort.Write(UCase(iInput) & Chr(13))
     End Function

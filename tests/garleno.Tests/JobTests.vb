@@ -7,10 +7,12 @@ Public Class JobTests
 
     ''' <summary>
     ''' Shows the main window as Main does (modal) with a fresh start's settings and the driver for
-    ''' the adapter on COM1, connects as a user would (Connection > Open) unless told not to, runs
-    ''' the job, then closes the window and waits for its polling thread to end.
+    ''' the adapter on COM1, shows the tab named, connects as a user would (Connection > Open)
+    ''' unless told not to, runs the job, then closes the window and waits for its polling thread
+    ''' to end. The tab is chosen before polling starts, as Mono's controls are not safe to redraw
+    ''' while the polling thread updates them.
     ''' </summary>
-    Private Shared Sub WithMainWindow(ByVal Kind As String, ByVal Job As Action(Of frmMain, Bench), Optional ByVal Connect As Boolean = True)
+    Private Shared Sub WithMainWindow(ByVal Kind As String, ByVal Job As Action(Of frmMain, Bench), Optional ByVal Connect As Boolean = True, Optional ByVal Tab As String = "tabMain")
         Using Line As New Bench(Kind)
             COMSettings = New COM.COMCLass
             GarlenoSettings = New AppSettings With {.InterfaceType = If(Kind = "mobydic", eInterfaceType.mOByDic, eInterfaceType.ELM)}
@@ -20,6 +22,7 @@ Public Class JobTests
             AddHandler Window.Shown, Sub()
                                          Try
                                              Polling = CType(GetType(frmMain).GetField("WorkingThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Window), Thread)
+                                             Window.TabControl1.SelectedTab = Window.TabControl1.TabPages(Tab)
                                              If Connect Then
                                                  Window.mnuOpenConnection.PerformClick()
                                                  Assert.True(Garleno.WaitFor(Function() Window.pnlHardwareID.Text <> "Interface Unknown"))
@@ -149,14 +152,13 @@ Public Class JobTests
                                                     Dim Car = Line.HoldAt(15)
                                                     Window.chkGauge1.Checked = True
                                                     Window.chkGauge2.Checked = True
-                                                    ShowTab(Window, Window.tabGauges)
                                                     Dim Tachometer = Window.GaugeContainer1.CircularGauges("Default").Pointers("Default")
                                                     Dim Speedometer = Window.GaugeContainer2.CircularGauges("Default").Pointers("Default")
                                                     Assert.True(Garleno.WaitFor(Function() Speedometer.Value > 0))
                                                     Assert.InRange(Tachometer.Value, (Car.Rpm - 1) / 1000, (Car.Rpm + 1) / 1000)
                                                     Assert.InRange(Window.GaugeContainer1.NumericIndicators(0).Value, Car.Rpm - 1, Car.Rpm + 1)
                                                     Assert.Equal(New Conversion().ConvertValue(Math.Round(Car.SpeedKmh), Conversion.ConversionType.Speed), Speedometer.Value)
-                                                End Sub))
+                                                End Sub, Tab:="tabGauges"))
     End Sub
 
     ''' <summary>
@@ -167,7 +169,6 @@ Public Class JobTests
         Garleno.Run(Sub() WithMainWindow("elm", Sub(Window, Line)
                                                     Window.cboChart1.SelectedIndex = 8
                                                     Window.chkChart1.Checked = True
-                                                    ShowTab(Window, Window.tabCharts)
                                                     Dim Points = Window.Chart1.Series(0).Points
                                                     Dim Area = Window.Chart1.ChartAreas(0)
                                                     Assert.True(Garleno.WaitFor(Function() Area.AxisX.Minimum >= 10, 30))
@@ -177,7 +178,7 @@ Public Class JobTests
                                                     Assert.Equal(Points.Max(Function(Point) Point.YValues(0)), Area.AxisY.Maximum)
                                                     Assert.All(Points, Sub(Point) Assert.InRange(Point.YValues(0), 700, 7000))
                                                     Assert.Equal(Area.AxisX.Maximum - 30, Area.AxisX.Minimum)
-                                                End Sub))
+                                                End Sub, Tab:="tabCharts"))
     End Sub
 
     <Theory, InlineData("elm"), InlineData("mobydic")>
@@ -187,7 +188,6 @@ Public Class JobTests
 
     Private Shared Sub ErrorCodes()
         WithMainWindow(Garleno.Argument(0), Sub(Window, Line)
-                                                ShowTab(Window, Window.tabErrorCodes)
                                                 Assert.True(Garleno.WaitFor(Function() Window.lstErrorCodes.Items.Count = 2))
                                                 Assert.Equal("2 Error Code(s)", Window.lblErrorCodeCount.Text)
                                                 Assert.NotNull(Window.picMIL.Image)
@@ -202,7 +202,7 @@ Public Class JobTests
                                                 Window.btnRefresh.PerformClick()
                                                 Assert.Equal("P0420 Catalyst System Efficiency Below Threshold (Bank 1)", Window.lstErrorCodes.Items(0))
                                                 Assert.Equal("1 Error Code(s)", Window.lblErrorCodeCount.Text)
-                                            End Sub)
+                                            End Sub, Tab:="tabErrorCodes")
     End Sub
 
     <Fact>
@@ -210,11 +210,10 @@ Public Class JobTests
         Garleno.Run(Sub() WithMainWindow("elm", Sub(Window, Line)
                                                     Dim Frozen = Line.Car.FreezeFrame
                                                     Window.chkFFAll.Checked = True
-                                                    ShowTab(Window, Window.tabFreezeFrame)
                                                     Assert.True(Garleno.WaitFor(Function() Window.lbl021B.Text = "NO DATA"))
                                                     Assert.InRange(CDbl(Window.lbl020C.Text), Frozen.Rpm - 1, Frozen.Rpm + 1)
                                                     Assert.Equal(New Conversion().ConvertValue(Math.Round(Frozen.SpeedKmh), Conversion.ConversionType.Speed) & " MPH", Window.lbl020D.Text)
-                                                End Sub))
+                                                End Sub, Tab:="tabFreezeFrame"))
     End Sub
 
     <Fact>
@@ -231,6 +230,7 @@ Public Class JobTests
                                                     ShowTab(Window, Window.tabDataLog)
                                                     Dim LogFile As String = Path.Combine(Line.Folder, "drive.txt")
                                                     Garleno.WhenShown(Of Form)(Sub(Dialog)
+                                                                                   Garleno.WaitFor(Function() False, 1)
                                                                                    Garleno.AllControls(Dialog).OfType(Of ComboBox).First(Function(Box) Box.DropDownStyle = ComboBoxStyle.DropDown).Text = LogFile
                                                                                    Garleno.AllControls(Dialog).OfType(Of Button).First(Function(Button) Button.Text = "Save").PerformClick()
                                                                                End Sub, "Save As")
@@ -249,12 +249,11 @@ Public Class JobTests
 
     Private Shared Sub SerialInterface()
         WithMainWindow(Garleno.Argument(0), Sub(Window, Line)
-                                                ShowTab(Window, Window.tabSerialInterface)
                                                 Window.txtInput.Text = Garleno.Argument(1)
                                                 Window.btnSendInput.PerformClick()
                                                 Assert.Equal("", Window.txtInput.Text)
                                                 Assert.True(Garleno.WaitFor(Function() Window.txtOutput.Text.Contains(Garleno.Argument(2))), Window.txtOutput.Text)
-                                            End Sub)
+                                            End Sub, Tab:="tabSerialInterface")
     End Sub
 
     ''' <summary>
@@ -263,7 +262,6 @@ Public Class JobTests
     <Fact>
     Public Sub QuarterMileTimesTheRun()
         Garleno.Run(Sub() WithMainWindow("elm", Sub(Window, Line)
-                                                    ShowTab(Window, Window.tabQuarterMile)
                                                     Window.btnStartQuarterMile.PerformClick()
                                                     Assert.False(Window.btnStartQuarterMile.Enabled)
                                                     Assert.True(Garleno.WaitFor(Function() Window.btnStartQuarterMile.Enabled, 40))
@@ -272,13 +270,12 @@ Public Class JobTests
                                                     Assert.InRange(CDbl(Window.lblQT8MT.Text), 5, Quarter - 2)
                                                     Assert.InRange(CDbl(Window.lblQT60.Text), 3, CDbl(Window.lblQT8MT.Text))
                                                     Assert.EndsWith(" MPH", Window.lblQT4MS.Text)
-                                                End Sub))
+                                                End Sub, Tab:="tabQuarterMile"))
     End Sub
 
     <Fact>
     Public Sub DynoPlotsPowerAgainstRpm()
         Garleno.Run(Sub() WithMainWindow("elm", Sub(Window, Line)
-                                                    ShowTab(Window, Window.tabDyno)
                                                     Window.txtDynoWeight.Text = "3200"
                                                     Window.txtDynoTireWidth.Text = "225"
                                                     Window.txtDynoAspectRatio.Text = "45"
@@ -289,13 +286,12 @@ Public Class JobTests
                                                     Assert.Matches("^\d+ @ \d+ RPM$", Window.lblMaxHP.Text)
                                                     Assert.Matches("^\d+ @ \d+ RPM$", Window.lblMaxTorqueValue.Text)
                                                     Assert.True(Power(Power.Count - 1).XValue > Power(0).XValue)
-                                                End Sub))
+                                                End Sub, Tab:="tabDyno"))
     End Sub
 
     <Fact>
     Public Sub DynoRefusesAFieldLeftAtZero()
         Garleno.Run(Sub() WithMainWindow("elm", Sub(Window, Line)
-                                                    ShowTab(Window, Window.tabDyno)
                                                     Window.txtDynoWeight.Text = "3200"
                                                     Dim Shown As Boolean
                                                     Garleno.WhenShown(Of Form)(Sub(Box)
@@ -305,7 +301,7 @@ Public Class JobTests
                                                     Window.btnDynoStart.PerformClick()
                                                     Assert.True(Shown)
                                                     Assert.False(Window.booDynoStarted)
-                                                End Sub))
+                                                End Sub, Tab:="tabDyno"))
     End Sub
 
     ''' <summary>
