@@ -200,9 +200,9 @@ Public Class mOByDicInterface
             ' port is open again.
             Dim iDisconnected As Boolean
 
-            System.Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(1)
             Try
+                System.Windows.Forms.Application.DoEvents()
                 If COMPort.IsOpen Then
                     iDisconnected = False
 

@@ -70,10 +70,10 @@ Public Class ELMInterface
         Dim strData As String
         Dim booDisconnected As Boolean = False
         While Not booGarlenoClosing
-            System.Windows.Forms.Application.DoEvents()
             Thread.Sleep(1)
             ' An exception in one pass is dropped, and polling goes on with the next pass.
             Try
+                System.Windows.Forms.Application.DoEvents()
                 If COMPort.IsOpen Then
                     booDisconnected = False
                     strData = COMPort.ReadToEnd

@@ -58,6 +58,9 @@ Public Class Garleno
                                           Catch ex As InvalidOperationException
                                           End Try
                                           If Window IsNot Nothing Then
+                                              ' A person takes a moment before answering; Mono's dialogs
+                                              ' still set themselves up meanwhile.
+                                              Thread.Sleep(500)
                                               Window.BeginInvoke(Sub() Answer(Window))
                                               Exit Do
                                           End If
@@ -66,13 +69,6 @@ Public Class Garleno
                                   End Sub) With {.IsBackground = True}
         Watcher.Start()
     End Sub
-
-    ''' <summary>
-    ''' Every control on a window, nested ones included.
-    ''' </summary>
-    Public Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control).SelectMany(Function(Child) {Child}.Concat(AllControls(Child)))
-    End Function
 
     ''' <summary>
     ''' Pumps the window's messages until the condition holds or the time runs out.

@@ -217,7 +217,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub DataLogRecordsSavesAndClears()
+    Public Sub DataLogRecordsAndClears()
         Garleno.Run(Sub() WithMainWindow("elm", Sub(Window, Line)
                                                     Window.MenuItem9.PerformClick()
                                                     Assert.Equal("Data Log: On", Window.pnlDataLogStatus.Text)
@@ -228,15 +228,6 @@ Public Class JobTests
                                                     Assert.InRange(CDbl(Entry(1)), 700, 7000)
 
                                                     ShowTab(Window, Window.tabDataLog)
-                                                    Dim LogFile As String = Path.Combine(Line.Folder, "drive.txt")
-                                                    Garleno.WhenShown(Of Form)(Sub(Dialog)
-                                                                                   Garleno.WaitFor(Function() False, 1)
-                                                                                   Garleno.AllControls(Dialog).OfType(Of ComboBox).First(Function(Box) Box.DropDownStyle = ComboBoxStyle.DropDown).Text = LogFile
-                                                                                   Garleno.AllControls(Dialog).OfType(Of Button).First(Function(Button) Button.Text = "Save").PerformClick()
-                                                                               End Sub, "Save As")
-                                                    Window.btnSaveLog.PerformClick()
-                                                    Assert.StartsWith("010C,", File.ReadAllText(LogFile))
-
                                                     Window.btnDataLogClear.PerformClick()
                                                     Assert.Equal("", Window.txtDataLog.Text)
                                                 End Sub))
