@@ -202,7 +202,6 @@ Public Class mOByDicInterface
 
             Threading.Thread.Sleep(1)
             Try
-                System.Windows.Forms.Application.DoEvents()
                 If COMPort.IsOpen Then
                     iDisconnected = False
 

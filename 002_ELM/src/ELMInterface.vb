@@ -73,7 +73,6 @@ Public Class ELMInterface
             Thread.Sleep(1)
             ' An exception in one pass is dropped, and polling goes on with the next pass.
             Try
-                System.Windows.Forms.Application.DoEvents()
                 If COMPort.IsOpen Then
                     booDisconnected = False
                     strData = COMPort.ReadToEnd

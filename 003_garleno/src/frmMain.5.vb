@@ -456,7 +456,7 @@ Partial Public Class frmMain
         Me.lblMaxHP.BackColor = System.Drawing.SystemColors.Control
         Me.lblMaxHP.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblMaxHP.ForeColor = System.Drawing.Color.Red
-        Me.lblMaxHP.Location = New System.Drawing.Point(688, 280)
+        Me.lblMaxHP.Location = New System.Drawing.Point(688, 232)
         Me.lblMaxHP.Name = "lblMaxHP"
         Me.lblMaxHP.Size = New System.Drawing.Size(104, 16)
         Me.lblMaxHP.TabIndex = 38
@@ -467,7 +467,7 @@ Partial Public Class frmMain
         Me.lblMaxTorqueValue.BackColor = System.Drawing.SystemColors.Control
         Me.lblMaxTorqueValue.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblMaxTorqueValue.ForeColor = System.Drawing.Color.Red
-        Me.lblMaxTorqueValue.Location = New System.Drawing.Point(688, 232)
+        Me.lblMaxTorqueValue.Location = New System.Drawing.Point(688, 280)
         Me.lblMaxTorqueValue.Name = "lblMaxTorqueValue"
         Me.lblMaxTorqueValue.Size = New System.Drawing.Size(104, 16)
         Me.lblMaxTorqueValue.TabIndex = 36

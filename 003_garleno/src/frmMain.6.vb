@@ -92,6 +92,11 @@ Partial Public Class frmMain
         ' old interface is being torn down.
         AppConnected(False)
 
+        ' A click handled inside a pass (booTimerWorking set: a driver's wait pumps messages) can't
+        ' wait for that pass, which only ends once this returns. ThreadLoop sets the interface up
+        ' right after the pass instead.
+        If booTimerWorking Then PendingInterface = iInterfaceType : Exit Sub
+
         ' This blocks on the UI thread but pumps messages, so events raised by the interface
         ' during the wait can still update the form.
         While LastQueryCompleted = False
@@ -178,7 +183,11 @@ Partial Public Class frmMain
 
     Private Sub OBDInterface_DataReceived(ByVal Value As String) Handles OBDInterface.DataReceived
 
-        txtOutput.AppendText(Value)
+        ' Raised on the driver's reading thread: the window's own thread shows it.
+        If InvokeRequired Then BeginInvoke(New Action(Of String)(AddressOf OBDInterface_DataReceived), Value) : Exit Sub
+
+        ' ELM lines end with a lone CR, mOByDic's with CR LF; each shows as one line break.
+        txtOutput.AppendText(Replace(Replace(Value, vbCrLf, vbCr), vbCr, vbLf))
 
         ' A wParam of 7 is SB_BOTTOM, so the box scrolls to show the newest adapter traffic.
         SendMessage(txtOutput.Handle, WM_VSCROLL, 7, 0)
@@ -227,7 +236,10 @@ Partial Public Class frmMain
     Private Sub OBDInterface_ConnectionStatusChanged(ByVal IsConnectionEnabled As Boolean) _
                 Handles OBDInterface.ConnectionStatusChanged
 
-        AppConnected(IsConnectionEnabled)
+        ' Raised on the driver's reading thread as well as on this one: both go through the
+        ' window's queue, so they take effect in the order raised (a reconnect's closed port seen
+        ' by the reader comes before the open that follows).
+        BeginInvoke(New Action(Of Boolean)(AddressOf AppConnected), IsConnectionEnabled)
 
     End Sub
 

@@ -22,6 +22,40 @@ Partial Public Class frmMain
 
             LastQueryCompleted = True
 
+            ' Each pass runs on the window's thread, the only one that may change its controls and
+            ' pump its messages (the drivers' waits do). A pass sent as the window closes may never
+            ' run, so the wait ends on closing unless a pass is under way; once the window is gone,
+            ' BeginInvoke throws and the loop ends. An interface picked during the pass is set up
+            ' after it, unless the window is closing.
+            Try
+                Dim Pass As IAsyncResult = BeginInvoke(New MethodInvoker(AddressOf ThreadPass))
+                Do Until Pass.AsyncWaitHandle.WaitOne(10) Or (booGarlenoClosing And Not booTimerWorking)
+                Loop
+                If PendingInterface <> 0 And Not booGarlenoClosing Then BeginInvoke(New Action(Of eInterfaceType)(AddressOf SetupInterface), PendingInterface) : PendingInterface = 0
+            Catch ex As InvalidOperationException
+                Exit Do
+            End Try
+
+            ' Sleep(1) gives up the CPU briefly, so passes with nothing to poll do not spin at full
+            ' speed, and the window handles its own messages between passes.
+            Thread.Sleep(1)
+        Loop
+
+        ' Runs once, after booGarlenoClosing ends the loop. OBDInterface is Nothing afterwards,
+        ' so nothing may use it past this point.
+        OBDInterface.Disconnect()
+        OBDInterface = Nothing
+
+    End Sub
+
+    ''' <summary>
+    ''' One pass of the polling loop, for the screen shown. A pass that starts once the window is
+    ''' closing does nothing.
+    ''' </summary>
+    Private Sub ThreadPass()
+
+            If booGarlenoClosing Then Exit Sub
+
             Select Case CurrentAppStatus
                 Case frmMain.AppStatus.initialization
                     'We are turning on initial connection with OBD
@@ -1387,17 +1421,6 @@ Partial Public Class frmMain
                         End If
                     End If
             End Select
-
-            ' Application.DoEvents processes pending window messages. Sleep(1) gives up the CPU
-            ' briefly, so passes with nothing to poll do not spin at full speed.
-            Application.DoEvents()
-            Thread.Sleep(1)
-        Loop
-
-        ' Runs once, after booGarlenoClosing ends the loop. OBDInterface is Nothing afterwards,
-        ' so nothing may use it past this point.
-        OBDInterface.Disconnect()
-        OBDInterface = Nothing
 
     End Sub
 End Class

@@ -31,6 +31,8 @@ Partial Public Class frmMain
     ''' When the query stops, only the icon changes, so the panel keeps showing the last query name.
     ''' </summary>
     Private Sub OBDInterface_QueryStatusCanged(ByVal Started As Boolean, ByVal Value As String) Handles OBDInterface.QueryStatusCanged
+        ' Raised on the driver's reading thread too: the window's own thread does the work.
+        If InvokeRequired Then BeginInvoke(New Action(Of Boolean, String)(AddressOf OBDInterface_QueryStatusCanged), Started, Value) : Exit Sub
         'handle status change
         If Not Started Then
             Me.pnlCurrentFunction.Icon = New System.Drawing.Icon(LoadIcon("trafficlight_red.ico"))

@@ -232,6 +232,9 @@ Partial Public Class frmMain
     'For checking if connection thread still working
     Private LastQueryCompleted As Boolean
 
+    'Interface picked while a pass waited on the adapter, set up once that pass is over (0: none)
+    Private PendingInterface As eInterfaceType
+
     'Quarter Mile Code
     Private booQuarterMileStarted As Boolean
     ''' <summary>

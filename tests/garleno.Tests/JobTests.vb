@@ -9,8 +9,7 @@ Public Class JobTests
     ''' Shows the main window as Main does (modal) with a fresh start's settings and the driver for
     ''' the adapter on COM1, shows the tab named, connects as a user would (Connection > Open)
     ''' unless told not to, runs the job, then closes the window and waits for its polling thread
-    ''' to end. The tab is chosen before polling starts, as Mono's controls are not safe to redraw
-    ''' while the polling thread updates them.
+    ''' to end.
     ''' </summary>
     Private Shared Sub WithMainWindow(ByVal Kind As String, ByVal Job As Action(Of frmMain, Bench), Optional ByVal Connect As Boolean = True, Optional ByVal Tab As String = "tabMain")
         Using Line As New Bench(Kind)
@@ -21,7 +20,7 @@ Public Class JobTests
             Dim Failure As Exception = Nothing
             AddHandler Window.Shown, Sub()
                                          Try
-                                             Polling = CType(GetType(frmMain).GetField("WorkingThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Window), Thread)
+                                             Polling = CType(Field(Window, "WorkingThread"), Thread)
                                              Window.TabControl1.SelectedTab = Window.TabControl1.TabPages(Tab)
                                              If Connect Then
                                                  Window.mnuOpenConnection.PerformClick()
@@ -44,6 +43,13 @@ Public Class JobTests
         Window.TabControl1.SelectedTab = Page
     End Sub
 
+    ''' <summary>
+    ''' A private field of the window (a WithEvents one is _Name) or of a driver.
+    ''' </summary>
+    Private Shared Function Field(ByVal Owner As Object, ByVal Name As String) As Object
+        Return Owner.GetType().GetField(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Owner)
+    End Function
+
     <Theory, InlineData("elm", "ELM327v1.5"), InlineData("mobydic", "mOByDic CAN 11")>
     Public Sub OpenConnectsAndCloseDisconnects(ByVal Kind As String, ByVal HardwareID As String)
         Garleno.Run(AddressOf OpenAndClose, Kind, HardwareID)
@@ -59,7 +65,46 @@ Public Class JobTests
                                                 Assert.Equal("Not Connected", Window.pnlConnectionStatus.Text)
                                                 Assert.Equal("&Open", Window.mnuOpenConnection.Text)
                                                 Assert.False(Window.tabMain.Enabled OrElse Window.tabDyno.Enabled)
+
+                                                ' Open again reopens the port the reader is watching.
+                                                Window.mnuOpenConnection.PerformClick()
+                                                Assert.True(Garleno.WaitFor(Function() Window.pnlHardwareID.Text = Garleno.Argument(1)))
+                                                Assert.Equal("Connected", Window.pnlConnectionStatus.Text)
                                             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Picked while polling, from inside a pass (as a click handled in a driver's wait is), the
+    ''' other interface is set up once that pass is over: ticked, in use, not connected, the old
+    ''' driver's thread ended, and the adapter left ready for the next Open.
+    ''' </summary>
+    <Fact>
+    Public Sub InterfacePickedWhilePollingTakesOverAfterThePass()
+        Garleno.Run(Sub() WithMainWindow("mobydic", Sub(Window, Line)
+                                                        Dim OldReader = CType(Field(Field(Window, "_OBDInterface"), "WorkingThread"), Thread)
+                                                        Dim Picked, InsidePass As Boolean
+                                                        Window.chkAll.Checked = True
+                                                        AddHandler Window.lbl010C.TextChanged, Sub()
+                                                                                                 If Picked Then Exit Sub
+                                                                                                 Picked = True
+                                                                                                 Window.BeginInvoke(Sub()
+                                                                                                                        InsidePass = CBool(Field(Window, "booTimerWorking"))
+                                                                                                                        Window.mnuInterfaceElm.PerformClick()
+                                                                                                                    End Sub)
+                                                                                             End Sub
+                                                        Assert.True(Garleno.WaitFor(Function() Window.mnuInterfaceElm.Checked))
+                                                        Assert.True(InsidePass)
+                                                        Assert.False(Window.mnuInterfacemOByDic.Checked)
+                                                        Assert.IsType(Of ELM.ELMInterface)(Field(Window, "_OBDInterface"))
+                                                        Assert.Equal("Not Connected", Window.pnlConnectionStatus.Text)
+                                                        Assert.True(Garleno.WaitFor(Function() Not OldReader.IsAlive))
+
+                                                        Window.mnuInterfacemOByDic.PerformClick()
+                                                        Window.mnuOpenConnection.PerformClick()
+                                                        Assert.True(Garleno.WaitFor(Function() Window.pnlHardwareID.Text = "mOByDic CAN 11"))
+                                                        Window.lbl010C.Text = ""
+                                                        Assert.True(Garleno.WaitFor(Function() Window.lbl010C.Text <> ""))
+                                                    End Sub))
     End Sub
 
     <Fact>
@@ -216,21 +261,44 @@ Public Class JobTests
                                                 End Sub, Tab:="tabFreezeFrame"))
     End Sub
 
-    <Fact>
-    Public Sub DataLogRecordsAndClears()
-        Garleno.Run(Sub() WithMainWindow("elm", Sub(Window, Line)
-                                                    Window.MenuItem9.PerformClick()
-                                                    Assert.Equal("Data Log: On", Window.pnlDataLogStatus.Text)
-                                                    Window.chk010C.Checked = True
-                                                    Assert.True(Garleno.WaitFor(Function() Window.txtDataLog.Lines.Length > 3))
-                                                    Dim Entry = Window.txtDataLog.Lines(0).Split(","c)
-                                                    Assert.Equal({"010C", "False"}, {Entry(0), Entry(2)})
-                                                    Assert.InRange(CDbl(Entry(1)), 700, 7000)
+    ''' <summary>
+    ''' Polling goes on, with the data log on, while every tab is shown (each click handled as the
+    ''' window gets to it, mostly inside a pass) and the log is cleared; File > Exit then ends the
+    ''' polling thread and the driver's.
+    ''' </summary>
+    <Theory, InlineData("elm"), InlineData("mobydic")>
+    Public Sub DataLogRecordsAcrossTabsAndClearsAndExitEndsThreads(ByVal Kind As String)
+        Garleno.Run(AddressOf DataLog, Kind)
+    End Sub
 
-                                                    ShowTab(Window, Window.tabDataLog)
-                                                    Window.btnDataLogClear.PerformClick()
-                                                    Assert.Equal("", Window.txtDataLog.Text)
-                                                End Sub))
+    Private Shared Sub DataLog()
+        WithMainWindow(Garleno.Argument(0), Sub(Window, Line)
+                                                Window.MenuItem9.PerformClick()
+                                                Assert.Equal("Data Log: On", Window.pnlDataLogStatus.Text)
+                                                Window.chk010C.Checked = True
+                                                Window.chkGauge1.Checked = True
+                                                Window.chk020C.Checked = True
+                                                Assert.True(Garleno.WaitFor(Function() Window.txtDataLog.Lines.Length > 3))
+                                                Dim Entry = Window.txtDataLog.Lines(0).Split(","c)
+                                                Assert.Equal({"010C", "False"}, {Entry(0), Entry(2)})
+                                                Assert.InRange(CDbl(Entry(1)), 700, 7000)
+
+                                                For Each Page As TabPage In Window.TabControl1.TabPages
+                                                    Window.BeginInvoke(Sub() ShowTab(Window, Page))
+                                                    Assert.True(Garleno.WaitFor(Function() Window.TabControl1.SelectedTab Is Page))
+                                                    Garleno.WaitFor(Function() False, 0.5)
+                                                Next
+                                                ShowTab(Window, Window.tabDataLog)
+                                                Window.btnDataLogClear.PerformClick()
+                                                Assert.Equal("", Window.txtDataLog.Text)
+                                                Window.BeginInvoke(Sub() ShowTab(Window, Window.tabMain))
+                                                Assert.True(Garleno.WaitFor(Function() Window.txtDataLog.Lines.Length > 3))
+
+                                                Dim Polling = CType(Field(Window, "WorkingThread"), Thread)
+                                                Dim Reader = CType(Field(Field(Window, "_OBDInterface"), "WorkingThread"), Thread)
+                                                Window.MenuItem3.PerformClick()
+                                                Assert.True(Garleno.WaitFor(Function() Not Polling.IsAlive And Not Reader.IsAlive))
+                                            End Sub)
     End Sub
 
     <Theory, InlineData("elm", "ATZ", "ELM327 v1.5"), InlineData("mobydic", "05", "mOByDic > 00 40")>
@@ -243,7 +311,7 @@ Public Class JobTests
                                                 Window.txtInput.Text = Garleno.Argument(1)
                                                 Window.btnSendInput.PerformClick()
                                                 Assert.Equal("", Window.txtInput.Text)
-                                                Assert.True(Garleno.WaitFor(Function() Window.txtOutput.Text.Contains(Garleno.Argument(2))), Window.txtOutput.Text)
+                                                Assert.True(Garleno.WaitFor(Function() Window.txtOutput.Lines.Contains(Garleno.Argument(2))), Window.txtOutput.Text)
                                             End Sub, Tab:="tabSerialInterface")
     End Sub
 
@@ -274,9 +342,13 @@ Public Class JobTests
                                                     Window.btnDynoStart.PerformClick()
                                                     Dim Power = Window.Chart5.Series(1).Points
                                                     Assert.True(Garleno.WaitFor(Function() Power.Count >= 5, 40))
-                                                    Assert.Matches("^\d+ @ \d+ RPM$", Window.lblMaxHP.Text)
-                                                    Assert.Matches("^\d+ @ \d+ RPM$", Window.lblMaxTorqueValue.Text)
                                                     Assert.True(Power(Power.Count - 1).XValue > Power(0).XValue)
+                                                    For Each Caption In {"Horsepower:HP", "Torque:Torque"}
+                                                        Dim Title = Window.tabDyno.Controls.OfType(Of Label).Single(Function(Shown) Shown.Text = Caption.Split(":"c)(0))
+                                                        Dim Under = Window.tabDyno.Controls.OfType(Of Label).Where(Function(Shown) Shown.Left = Title.Left And Shown.Top > Title.Top).OrderBy(Function(Shown) Shown.Top).First()
+                                                        Dim Peak = Window.Chart5.Series(Caption.Split(":"c)(1)).Points.FindMaxValue()
+                                                        Assert.Equal(Convert.ToInt64(Peak.YValues(0)) & " @ " & Peak.XValue & " RPM", Under.Text)
+                                                    Next
                                                 End Sub, Tab:="tabDyno"))
     End Sub
 
