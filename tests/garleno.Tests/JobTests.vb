@@ -368,14 +368,17 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Nothing on the port: Open reports the error in a popup and, with the error log on, in
-    ''' error.dig; the program goes on.
+    ''' Nothing on the port: Open reports the error in a popup and, with the error log on, appends
+    ''' it to the error.dig that ships in the program's folder (its working folder, as start.sh
+    ''' runs it); the program goes on.
     ''' </summary>
     <Fact>
     Public Sub OpenWithoutAdapterReportsTheErrorAndLogsIt()
         Garleno.Run(Sub() WithMainWindow("elm", Sub(Window, Line)
                                                     COMSettings.Port = 9
-                                                    File.WriteAllText("error.dig", "")
+                                                    Environment.CurrentDirectory = Application.StartupPath
+                                                    Assert.True(File.Exists("error.dig"))
+                                                    Dim Logged As Integer = File.ReadAllLines("error.dig").Length
                                                     Window.MenuItem14.PerformClick()
                                                     Dim Message As String = Nothing
                                                     Garleno.WhenShown(Of frmError)(Sub(Popup)
@@ -384,7 +387,9 @@ Public Class JobTests
                                                                                    End Sub)
                                                     Window.mnuOpenConnection.PerformClick()
                                                     Assert.Contains("COM9", Message)
-                                                    Assert.Contains("Garleno,UpdateCOMSettings,", File.ReadAllText("error.dig"))
+                                                    Dim Lines As String() = File.ReadAllLines("error.dig")
+                                                    Assert.Equal(Logged + 1, Lines.Length)
+                                                    Assert.EndsWith("]Garleno,UpdateCOMSettings,The port COM9 does not exist.", Lines.Last())
                                                     Assert.Equal("Not Connected", Window.pnlConnectionStatus.Text)
                                                 End Sub, False))
     End Sub
