@@ -51,10 +51,18 @@ Public Class mOByDicInterface
     End Sub
 
     ''' <summary>
-    ''' Opens the port and starts the reader. An open failure propagates as the exception rethrown
-    ''' by InitializeCom; otherwise the result is True.
+    ''' Opens the port and starts the reader. After a Disconnect the reader ends and releases the
+    ''' port, so once it has, a new port and reader are made. An open failure propagates as the
+    ''' exception rethrown by InitializeCom; otherwise the result is True.
     ''' </summary>
     Public Function Connect() As Boolean Implements iInterface.iOBDInterface.Connect
+        If booGarlenoClosing Then
+            If WorkingThread.IsAlive Then WorkingThread.Join()
+            booGarlenoClosing = False
+            COMPort = New SerialConnection
+            COMPort.LicenseKey = "YOUR_LICENSE_KEY"
+            WorkingThread = New Threading.Thread(AddressOf SerialReadLoop)
+        End If
         InitializeCom()
 
         Return True
@@ -65,6 +73,7 @@ Public Class mOByDicInterface
         ' Only signals the reader. The port is closed on the reader's next pass, not before this
         ' returns.
         booGarlenoClosing = True
+        Return True
 
     End Function
 
@@ -149,6 +158,10 @@ Public Class mOByDicInterface
             COMPort.ReadToEnd()
             COMPort.Write(iData, 0, 1)
         Catch ex As Exception
+            ' A failed open leaves no request pending, so the caller reads DISCONNECT and not the
+            ' previous reply. A failed write ends through the reader's timeout, which reports the
+            ' link down.
+            If booFoundEnd Then strWorkingData = "DISCONNECT"
         End Try
 
     End Sub
@@ -350,15 +363,21 @@ FunctionEnd:
                 End If
 
             Catch ex As Exception
-
+                ' A read that throws on every pass (the device gone while the port still reads as
+                ' open) still ends a pending query after 15 seconds.
+                If DateDiff(DateInterval.Second, WriteTime, Now) > 15 And booFoundEnd = False Then
+                    RaiseEvent ConnectionStatusChanged(False)
+                    strWorkingData = "TIMEOUT"
+                    booFoundEnd = True
+                End If
 
             End Try
 
 
         Loop
 
-        ' Reached only after Disconnect. The port is disposed and set to Nothing, so this instance
-        ' cannot connect again.
+        ' Reached only after Disconnect. The port is disposed and set to Nothing; Connect makes a
+        ' new one.
         If COMPort.IsOpen Then COMPort.Close()
         COMPort.Dispose()
         COMPort = Nothing
@@ -569,10 +588,10 @@ FunctionEnd:
                 iWorkString = JustifyByte(iWorkString)
             End If
 
-            ' Character 1 is bit 7, the MIL flag. Substring(2) drops characters 1 and 2, so the
-            ' count comes from bits 0 to 5. For example, 0x83 gives MIL on with 3 faults.
+            ' Character 1 is bit 7, the MIL flag. Substring(1) drops it, so the count comes from
+            ' bits 0 to 6. For example, 0x83 gives MIL on with 3 faults.
             iFlags = CInt(Mid$(iWorkString, 1, 1))
-            iWorkString = iWorkString.Substring(2)
+            iWorkString = iWorkString.Substring(1)
             iQty = Convert.ToInt64(iWorkString, 2)
 
             If iFlags = 0 Then
@@ -2463,8 +2482,9 @@ FunctionEnd:
             iMode = &H3
             iPID = &H0
         ElseIf IFreezeFrame = True Then
-            ' This reply is not a 43 reply, so the reader takes its bytes from position 5.
-            iMode = &H1
+            ' PID 02 of mode 02 is the code that caused the freeze frame. This reply is not a 43
+            ' reply, so the reader takes its bytes from position 5.
+            iMode = &H2
             iPID = &H2
         End If
 

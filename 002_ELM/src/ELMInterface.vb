@@ -38,7 +38,15 @@ Public Class ELMInterface
         WorkingThread = New Thread(AddressOf SerialReadLoop)
     End Sub
     Public Function Connect() As Boolean Implements iInterface.iOBDInterface.Connect
-        ' True is returned whenever InitializeCom does not throw.
+        ' After a Disconnect the read loop ends and releases the port, so once it has, a new port
+        ' and read loop are made. True is returned whenever InitializeCom does not throw.
+        If booGarlenoClosing Then
+            If WorkingThread.IsAlive Then WorkingThread.Join()
+            booGarlenoClosing = False
+            COMPort = New Charon.Communications.SerialConnection
+            COMPort.LicenseKey = "XXXX XXXX XXXX"
+            WorkingThread = New Thread(AddressOf SerialReadLoop)
+        End If
         InitializeCom()
         Return True
     End Function
@@ -47,6 +55,7 @@ Public Class ELMInterface
         ' This only sets the flag. The read loop sees it on its next pass, closes and disposes the
         ' port, and ends.
         booGarlenoClosing = True
+        bRet = True
         Return bRet
     End Function
     Public Function SendInput(ByVal iInput As String) As String Implements iInterface.iOBDInterface.SendInput
@@ -71,7 +80,9 @@ Public Class ELMInterface
         Dim booDisconnected As Boolean = False
         While Not booGarlenoClosing
             Thread.Sleep(1)
-            ' An exception in one pass is dropped, and polling goes on with the next pass.
+            ' An exception in one pass is dropped, and polling goes on with the next pass. A read
+            ' that throws on every pass (the device gone while the port still reads as open) still
+            ' ends a pending reply once its time is up.
             Try
                 If COMPort.IsOpen Then
                     booDisconnected = False
@@ -111,6 +122,11 @@ Public Class ELMInterface
                     End If
                 End If
             Catch ex As Exception
+                If DateDiff(DateInterval.Second, WriteTime, Now) > 3 And booFoundEnd = False Then
+                    RaiseEvent ConnectionStatusChanged(False)
+                    strWorkingData = "TIMEOUT"
+                    booFoundEnd = True
+                End If
             End Try
         End While
         ' Disposes all serial events
@@ -238,10 +254,10 @@ Public Class ELMInterface
             If bDataResult.Length < 8 Then bDataResult = JustifyByte(bDataResult)
             ' Used to check MIL Status
             iMILOn = CInt(Mid(bDataResult, 1, 1))
-            ' Substring(2) drops the first two bit characters, so the readiness value passed on is
-            ' the low six bits. Example: "83" is "10000011". The MIL digit is 1, and "000011"
+            ' Substring(1) drops the MIL bit, so the value passed on is the stored-code count in
+            ' the low seven bits. Example: "83" is "10000011". The MIL digit is 1, and "0000011"
             ' gives 3.
-            bDataResult = bDataResult.Substring(2)
+            bDataResult = bDataResult.Substring(1)
             iValue = Convert.ToInt64(bDataResult, 2)
             If iMILOn = 0 Then
                 RaiseEvent MILStatusChanged(False, iValue)
@@ -1561,10 +1577,10 @@ Public Class ELMInterface
                 strCommand = "03"
                 strCompare = "43"
             ElseIf IFreezeFrame = True Then
-                ' The freeze frame form reads PID 02 of mode 01 instead of mode 03, and its reply
-                ' goes through the same two-byte decoding.
-                strCommand = "0102"
-                strCompare = "4102"
+                ' The freeze frame form reads PID 02 of mode 02, the code that caused the freeze
+                ' frame, instead of mode 03, and its reply goes through the same two-byte decoding.
+                strCommand = "0202"
+                strCompare = "4202"
             End If
             SendInput(strCommand)
             While Not booFoundEnd
@@ -1583,8 +1599,13 @@ Public Class ELMInterface
             If IsBadResult(strData) = True Then
                 Return ""
             End If
-            strData = StripString(strData, strCommand)
-            strData = Replace(strData, strCompare, "")
+            ' The header is taken off only where it starts a reply line, so the same digits inside
+            ' a code stay; the echo, blank lines and the prompt carry no code data.
+            Dim strLine As String, strCodeData As String = ""
+            For Each strLine In Split(Replace(Replace(strData, " ", ""), vbLf, ""), vbCr)
+                If strLine.StartsWith(strCompare) Then strCodeData &= Mid(strLine, Len(strCompare) + 1)
+            Next
+            strData = strCodeData
             ' Each trouble code takes four hex characters, two bytes, once the header is removed.
             ' The quotient is rounded when stored in an Integer.
             iNumberOfCodes = Len(strData) / 4

@@ -2,7 +2,8 @@
 ' had here. It holds only the members the adapter drivers call, and does the serial work on the
 ' port's device file (a relative name such as COM1 is the file or link of that name in the working
 ' folder). The file is opened non-blocking, so ReadByte and ReadToEnd never wait: they give -1 and
-' "" when nothing is waiting. Mono's SerialPort can't open a pseudo-terminal, so this talks to the
+' "" when nothing is waiting. A device that is gone (the far end of the line closed) makes reads and
+' writes throw an IOException. Mono's SerialPort can't open a pseudo-terminal, so this talks to the
 ' device through the C library.
 Public Class SerialConnection
     Implements IDisposable
@@ -10,12 +11,14 @@ Public Class SerialConnection
     Private Const O_RDWR As Integer = &H2
     Private Const O_NOCTTY As Integer = &H100
     Private Const O_NONBLOCK As Integer = &H800
+    ''' <summary>The C library's "nothing waiting" error of a non-blocking read or write.</summary>
+    Private Const EAGAIN As Integer = 11
 
     <DllImport("libc", EntryPoint:="open")> Private Shared Function NativeOpen(ByVal path As String, ByVal flags As Integer) As Integer
     End Function
-    <DllImport("libc", EntryPoint:="read")> Private Shared Function NativeRead(ByVal fd As Integer, ByVal buffer As Byte(), ByVal count As IntPtr) As IntPtr
+    <DllImport("libc", EntryPoint:="read", SetLastError:=True)> Private Shared Function NativeRead(ByVal fd As Integer, ByVal buffer As Byte(), ByVal count As IntPtr) As IntPtr
     End Function
-    <DllImport("libc", EntryPoint:="write")> Private Shared Function NativeWrite(ByVal fd As Integer, ByVal buffer As Byte(), ByVal count As IntPtr) As IntPtr
+    <DllImport("libc", EntryPoint:="write", SetLastError:=True)> Private Shared Function NativeWrite(ByVal fd As Integer, ByVal buffer As Byte(), ByVal count As IntPtr) As IntPtr
     End Function
     <DllImport("libc", EntryPoint:="close")> Private Shared Function NativeClose(ByVal fd As Integer) As Integer
     End Function
@@ -65,6 +68,7 @@ Public Class SerialConnection
             If Written > 0 Then
                 Rest = Rest.Skip(Written).ToArray()
             Else
+                CheckDevice(Written)
                 Threading.Thread.Sleep(1)
             End If
         Loop
@@ -76,7 +80,9 @@ Public Class SerialConnection
     Public Function ReadByte() As Integer
         If Not IsOpen Then Throw New InvalidOperationException("The port " & PortName & " is not open.")
         Dim Data(0) As Byte
-        If NativeRead(_Handle, Data, New IntPtr(1)).ToInt32() = 1 Then Return Data(0)
+        Dim Count As Integer = NativeRead(_Handle, Data, New IntPtr(1)).ToInt32()
+        If Count = 1 Then Return Data(0)
+        CheckDevice(Count)
         Return -1
     End Function
 
@@ -92,7 +98,16 @@ Public Class SerialConnection
             Text.Append(Encoding.GetEncoding(28591).GetString(Data, 0, Count))
             Count = NativeRead(_Handle, Data, New IntPtr(Data.Length)).ToInt32()
         Loop
+        If Text.Length = 0 Then CheckDevice(Count)
         Return Text.ToString()
     End Function
+
+    ''' <summary>
+    ''' Throws when a read or write gave Count for a device that is gone: a read of 0 bytes (the far
+    ''' end closed) or an error other than "nothing waiting".
+    ''' </summary>
+    Private Sub CheckDevice(ByVal Count As Integer)
+        If Count = 0 OrElse (Count < 0 AndAlso Marshal.GetLastWin32Error() <> EAGAIN) Then Throw New IOException("The port " & PortName & " is gone.")
+    End Sub
 
 End Class

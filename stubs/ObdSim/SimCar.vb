@@ -313,7 +313,7 @@ Public Class SimCar
 #End Region
 
 #Region "PID replies"
-    ''' <summary>PIDs of mode 01 this car answers: it has O2 sensors 1 and 2 on each bank only.</summary>
+    ''' <summary>PIDs this car answers (PID 02 in mode 02 only): it has O2 sensors 1 and 2 on each bank only.</summary>
     Public Shared Function Supported(pid As Byte) As Boolean
         Return pid <= 2 OrElse (pid >= &H4 AndAlso pid <= &H11) OrElse pid = &H14 OrElse pid = &H15 OrElse pid = &H18 OrElse pid = &H19
     End Function
@@ -323,21 +323,20 @@ Public Class SimCar
         Return Mode1Data(pid, Current())
     End Function
 
-    ''' <summary>Mode 01 data bytes for a given state; Nothing means NO DATA.</summary>
+    ''' <summary>
+    ''' Mode 01 data bytes for a given state; Nothing means NO DATA. PID 02, the code that caused the
+    ''' freeze frame, is read in mode 02 only.
+    ''' </summary>
     Public Function Mode1Data(pid As Byte, st As CarState) As Byte()
-        If Not Supported(pid) Then Return Nothing
+        If Not Supported(pid) OrElse pid = 2 Then Return Nothing
         Select Case pid
             Case 0
                 Dim mask As UInteger = 0
                 For p As Integer = 1 To 31
-                    If Supported(CByte(p)) Then mask = mask Or (1UI << (32 - p))
+                    If Supported(CByte(p)) AndAlso p <> 2 Then mask = mask Or (1UI << (32 - p))
                 Next
                 Return {CByte(mask >> 24), CByte((mask >> 16) And 255), CByte((mask >> 8) And 255), CByte(mask And 255)}
             Case 1 : Return StatusBytes()
-            Case 2
-                Dim fc As String = _freezeCode
-                If fc Is Nothing Then Return {0, 0}
-                Return EncodeCode(fc)
         End Select
         Return st.Encode(pid)
     End Function

@@ -22,6 +22,11 @@ Public Class DriverTests
             Dim Driver = Connect(kind)
             Assert.Equal(expected, Driver.GetHardwareID)
             Driver.Disconnect()
+
+            ' The same driver connects again after a Disconnect.
+            Assert.True(Driver.Connect())
+            Assert.Equal(expected, Driver.GetHardwareID)
+            Driver.Disconnect()
         End Using
     End Sub
 
@@ -36,9 +41,13 @@ Public Class DriverTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' P0443's bytes (04 43) hold the ELM reply's header 43; P0133 set the freeze frame.
+    ''' </summary>
     <Theory, InlineData("elm"), InlineData("mobydic")>
     Public Sub TroubleCodesReadClearedAndReadEmpty(ByVal kind As String)
-        Using New Bench(kind)
+        Using Line As New Bench(kind)
+            Line.Car.AddCode("P0443")
             Dim Driver = Connect(kind)
             Dim Lamp As Boolean, Count As Integer
             AddHandler Driver.MILStatusChanged, Sub(IsLampOn, ErrorCodes)
@@ -47,8 +56,9 @@ Public Class DriverTests
                                                 End Sub
             Assert.True(Driver.GetIsMILOn(False))
             Assert.True(Lamp)
-            Assert.Equal(2, Count)
-            Assert.Equal("P0133,P0301", Driver.GetErrorCodes(False))
+            Assert.Equal(3, Count)
+            Assert.Equal("P0133,P0301,P0443", Driver.GetErrorCodes(False))
+            Assert.Equal("P0133", Driver.GetErrorCodes(True))
 
             Assert.True(Driver.ResetMIL())
             Assert.False(Driver.GetIsMILOn(False))
@@ -89,6 +99,28 @@ Public Class DriverTests
             Loop
             Assert.Contains(reply, Received)
             Driver.Disconnect()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The line goes (the far end closes) while a request waits for its reply: reading the port
+    ''' then fails on every pass, and the request still times out with the link reported down.
+    ''' </summary>
+    <Theory, InlineData("elm"), InlineData("mobydic")>
+    Public Sub RequestPendingWhenTheLineGoesTimesOut(ByVal kind As String)
+        Using Line As New Bench(Nothing)
+            Dim Driver = Connect(kind)
+            Dim Connected As Boolean = True
+            AddHandler Driver.ConnectionStatusChanged, Sub(Value) Connected = Value
+            Dim Request As New Thread(Sub() Driver.GetPID("010C")) With {.IsBackground = True}
+            Request.Start()
+            Thread.Sleep(500)
+            ' Ending the bench closes the line's far end.
+            Line.Dispose()
+            Dim Ended As Boolean = Request.Join(20000)
+            Driver.Disconnect()
+            Assert.True(Ended)
+            Assert.False(Connected)
         End Using
     End Sub
 
