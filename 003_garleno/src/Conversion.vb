@@ -7,10 +7,11 @@ Public Class Conversion
         Temp = 1
         Pressure = 2
         Speed = 3
+        MassFlow = 4
     End Enum
 
     ''' <summary>
-    ''' °C to °F, kPa to PSI, or km/h to MPH, rounded to two decimals.
+    ''' °C to °F, kPa to PSI, km/h to MPH, or g/s to lb/min, rounded to two decimals.
     ''' </summary>
     Public Function ConvertValue(ByVal Value As Double, ByVal Type As ConversionType) As Double
         Select Case Type
@@ -20,6 +21,8 @@ Public Class Conversion
                 Value = Value * 0.145037738
             Case ConversionType.Speed
                 Value = Value * 0.621371192
+            Case ConversionType.MassFlow
+                Value = Value * 60 / 453.59237
         End Select
         Return Math.Round(Value, 2)
     End Function

@@ -287,7 +287,7 @@ Partial Public Class frmMain
                             End If
 
                             'Get Timing Advance
-                            If TabControl1.SelectedTab.Name <> "tabMain" Then booTimerWorking = False : Exit Select
+                            If TabControl1.SelectedTab.Name <> "tabMain" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk010E.Checked = True Then
                                 Try
                                     Value = CType(OBDInterface.GetPID("010E"), Double)
@@ -588,7 +588,8 @@ Partial Public Class frmMain
                                     If Value = -54545454 Then
                                         Value = 0
                                     End If
-                                    Value = DoConversion.ConvertValue(Value, Conversion.ConversionType.Speed)
+                                    ' The gauge reads lb/min.
+                                    Value = DoConversion.ConvertValue(Value, Conversion.ConversionType.MassFlow)
                                     GaugeContainer7.LinearGauges("Default").Pointers("Default").Value = Value
                                 Catch ex As Exception
                                     HandleError("Garleno", "ThreadLoop", ex, False)
@@ -665,7 +666,7 @@ Partial Public Class frmMain
                             End If
 
                             'Update Chart
-                            If TabControl1.SelectedTab.Name <> "tabCharts" Or booConnected = False Then booTimerWorking = False
+                            If TabControl1.SelectedTab.Name <> "tabCharts" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chkChart2.Checked = True Then
                                 Try
                                     Data = GetQueryByComboIndex(cboChart2.SelectedIndex)
@@ -705,7 +706,7 @@ Partial Public Class frmMain
                             End If
 
                             'Update Chart
-                            If TabControl1.SelectedTab.Name <> "tabCharts" Or booConnected = False Then booTimerWorking = False
+                            If TabControl1.SelectedTab.Name <> "tabCharts" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chkChart3.Checked = True Then
                                 Try
                                     Data = GetQueryByComboIndex(cboChart3.SelectedIndex)
@@ -745,7 +746,7 @@ Partial Public Class frmMain
                             End If
 
                             'Update Chart
-                            If TabControl1.SelectedTab.Name <> "tabCharts" Or booConnected = False Then booTimerWorking = False
+                            If TabControl1.SelectedTab.Name <> "tabCharts" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chkChart4.Checked = True Then
                                 Try
                                     Data = GetQueryByComboIndex(cboChart4.SelectedIndex)
@@ -1202,9 +1203,9 @@ Partial Public Class frmMain
                                             Ticks = MyTime.Subtract(LastDynoTime).TotalMilliseconds
                                             ' The interval uses the mean of the stored previous
                                             ' speed and this reading. For example, 40 and 60 give
-                                            ' 50.
+                                            ' 50. AvgMPH is the same mean in MPH.
                                             AvgKMH = (LastDynoKMH + Value) / 2
-                                            AvgMPH = (LastDynoMPH + Value) / 2
+                                            AvgMPH = (LastDynoMPH + DoConversion.ConvertValue(Value, Conversion.ConversionType.Speed)) / 2
 
                                             Distance = GetDistance(AvgKMH, Ticks / 1000)
 
@@ -1215,33 +1216,38 @@ Partial Public Class frmMain
                                             LastDynoMS = LastDynoMS + Ticks
 
                                             ' The dyno text boxes must hold numbers, because CType
-                                            ' throws on empty or non-numeric text.
-                                            Dyno = GetHorsepower(LastDynoDistance, LastDynoMS / 1000, CType(txtDynoWeight.Text, Double), _
-                                                                                                      CType(txtDynoTireWidth.Text, Double), _
-                                                                                                      CType(txtDynoAspectRatio.Text, Double), _
-                                                                                                      CType(txtDynoWheelDiameter.Text, Double), AvgMPH, LastDynoMaxRPM)
+                                            ' throws on empty or non-numeric text. Such a sample is
+                                            ' reported and skipped, and the run goes on.
+                                            Try
+                                                Dyno = GetHorsepower(LastDynoDistance, LastDynoMS / 1000, CType(txtDynoWeight.Text, Double), _
+                                                                                                          CType(txtDynoTireWidth.Text, Double), _
+                                                                                                          CType(txtDynoAspectRatio.Text, Double), _
+                                                                                                          CType(txtDynoWheelDiameter.Text, Double), AvgMPH, LastDynoMaxRPM)
 
-                                            ' LastDynoPlot is only set by an RPM pass that saw a
-                                            ' new maximum. The chart therefore gets a point only
-                                            ' when RPM climbs past its previous peak, and each
-                                            ' point is tagged with that peak RPM.
-                                            If LastDynoPlot = True Then
-                                                UpdateDynoChart(Dyno.HP, Dyno.Torque, LastDynoMaxRPM)
+                                                ' LastDynoPlot is only set by an RPM pass that saw a
+                                                ' new maximum. The chart therefore gets a point only
+                                                ' when RPM climbs past its previous peak, and each
+                                                ' point is tagged with that peak RPM.
+                                                If LastDynoPlot = True Then
+                                                    UpdateDynoChart(Dyno.HP, Dyno.Torque, LastDynoMaxRPM)
 
-                                                If Dyno.HP > MaxDynoHP Then
-                                                    ' Convert.ToInt64 rounds to the nearest whole
-                                                    ' number, with ties going to even. For example,
-                                                    ' 152.5 HP shows as 152 and 153.5 as 154.
-                                                    lblMaxHP.Text = Convert.ToInt64(Dyno.HP).ToString & " @ " & LastDynoMaxRPM & " RPM"
-                                                    MaxDynoHP = Dyno.HP
+                                                    If Dyno.HP > MaxDynoHP Then
+                                                        ' Convert.ToInt64 rounds to the nearest whole
+                                                        ' number, with ties going to even. For example,
+                                                        ' 152.5 HP shows as 152 and 153.5 as 154.
+                                                        lblMaxHP.Text = Convert.ToInt64(Dyno.HP).ToString & " @ " & LastDynoMaxRPM & " RPM"
+                                                        MaxDynoHP = Dyno.HP
+                                                    End If
+
+                                                    If Dyno.Torque > MaxDynoTorque Then
+                                                        lblMaxTorqueValue.Text = Convert.ToInt64(Dyno.Torque).ToString & " @ " & LastDynoMaxRPM & " RPM"
+                                                        MaxDynoTorque = Dyno.Torque
+                                                    End If
+
                                                 End If
-
-                                                If Dyno.Torque > MaxDynoTorque Then
-                                                    lblMaxTorqueValue.Text = Convert.ToInt64(Dyno.Torque).ToString & " @ " & LastDynoMaxRPM & " RPM"
-                                                    MaxDynoTorque = Dyno.Torque
-                                                End If
-
-                                            End If
+                                            Catch ex As Exception
+                                                HandleError("Garleno", "ThreadLoop", ex, False)
+                                            End Try
 
                                             ' LastDynoTime moves forward only after the sample has
                                             ' been used, so each interval is counted exactly once.
@@ -1253,6 +1259,9 @@ Partial Public Class frmMain
                                             MaxDynoTorque = 0
                                             MaxDynoHP = 0
                                         End If
+                                        ' This reading is the previous speed of the next interval.
+                                        LastDynoKMH = Value
+                                        LastDynoMPH = DoConversion.ConvertValue(Value, Conversion.ConversionType.Speed)
 
                                         booQueryOnRPM = True
                                     Case True

@@ -13,10 +13,10 @@ Partial Public Class frmMain
         Try
             Me.SaveFileDialog1.Filter = "txt files (*.txt)|*.txt"
             If Me.SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-                Dim oStream As StreamWriter
-                oStream = File.CreateText(Me.SaveFileDialog1.FileName)
-                oStream.Write(Me.txtDataLog.Text.ToString)
-                oStream.Close()
+                ' Using closes the file also when the write fails.
+                Using oStream As StreamWriter = File.CreateText(Me.SaveFileDialog1.FileName)
+                    oStream.Write(Me.txtDataLog.Text.ToString)
+                End Using
             End If
         Catch ex As Exception
             HandleError("Garleno", "btnSaveLog_Click", ex)
@@ -34,12 +34,15 @@ Partial Public Class frmMain
         ' Raised on the driver's reading thread too: the window's own thread does the work.
         If InvokeRequired Then BeginInvoke(New Action(Of Boolean, String)(AddressOf OBDInterface_QueryStatusCanged), Started, Value) : Exit Sub
         'handle status change
+        ' The icon replaced is disposed, as each query makes a new one.
+        Dim OldIcon As System.Drawing.Icon = Me.pnlCurrentFunction.Icon
         If Not Started Then
             Me.pnlCurrentFunction.Icon = New System.Drawing.Icon(LoadIcon("trafficlight_red.ico"))
         ElseIf Started = True Then
             Me.pnlCurrentFunction.Icon = New System.Drawing.Icon(LoadIcon("trafficlight_green.ico"))
             Me.pnlCurrentFunction.Text = "Current Query [ " & Value & " ]"
         End If
+        If OldIcon IsNot Nothing Then OldIcon.Dispose()
     End Sub
 
     ''' <summary>

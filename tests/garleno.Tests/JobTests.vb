@@ -197,12 +197,17 @@ Public Class JobTests
                                                     Dim Car = Line.HoldAt(15)
                                                     Window.chkGauge1.Checked = True
                                                     Window.chkGauge2.Checked = True
+                                                    Window.chkGauge7.Checked = True
                                                     Dim Tachometer = Window.GaugeContainer1.CircularGauges("Default").Pointers("Default")
                                                     Dim Speedometer = Window.GaugeContainer2.CircularGauges("Default").Pointers("Default")
                                                     Assert.True(Garleno.WaitFor(Function() Speedometer.Value > 0))
                                                     Assert.InRange(Tachometer.Value, (Car.Rpm - 1) / 1000, (Car.Rpm + 1) / 1000)
                                                     Assert.InRange(Window.GaugeContainer1.NumericIndicators(0).Value, Car.Rpm - 1, Car.Rpm + 1)
                                                     Assert.Equal(New Conversion().ConvertValue(Math.Round(Car.SpeedKmh), Conversion.ConversionType.Speed), Speedometer.Value)
+                                                    ' The air flow gauge reads lb/min (the ELM driver gives whole g/s).
+                                                    Dim AirFlow = Window.GaugeContainer7.LinearGauges("Default").Pointers("Default")
+                                                    Assert.True(Garleno.WaitFor(Function() AirFlow.Value > 0))
+                                                    Assert.Equal(Math.Round(Math.Round(Car.MafGs) * 60 / 453.59237, 2), AirFlow.Value)
                                                 End Sub, Tab:="tabGauges"))
     End Sub
 
@@ -339,9 +344,21 @@ Public Class JobTests
                                                     Window.txtDynoTireWidth.Text = "225"
                                                     Window.txtDynoAspectRatio.Text = "45"
                                                     Window.txtDynoWheelDiameter.Text = "17"
+                                                    ' Each new peak's power against the car's own: force (mass times
+                                                    ' the run's mean acceleration, 2d/t^2) times speed; 33000 ft lb/min
+                                                    ' is 1 HP.
+                                                    Dim Car = Line.Car
+                                                    Dim HP, Expected As Double
+                                                    AddHandler Window.lblMaxHP.TextChanged, Sub()
+                                                                                                Dim Sampled = Now, Seconds = Window.LastDynoMS / 1000
+                                                                                                Dim Feet = (Car.StateAt(Sampled).DistanceM - Car.StateAt(Sampled.AddSeconds(-Seconds)).DistanceM) * 3.2808399
+                                                                                                Expected = 3200 / 32.2 * (2 * Feet / Seconds ^ 2) * Car.StateAt(Sampled).SpeedKmh * 0.621371192 * 88 / 33000
+                                                                                                HP = CDbl(Window.lblMaxHP.Text.Split(" "c)(0))
+                                                                                            End Sub
                                                     Window.btnDynoStart.PerformClick()
                                                     Dim Power = Window.Chart5.Series(1).Points
-                                                    Assert.True(Garleno.WaitFor(Function() Power.Count >= 5, 40))
+                                                    Assert.True(Garleno.WaitFor(Function() Power.Count >= 5 And Window.LastDynoMS > 5000, 40))
+                                                    Assert.InRange(HP, Expected * 0.95, Expected * 1.05)
                                                     Assert.True(Power(Power.Count - 1).XValue > Power(0).XValue)
                                                     For Each Caption In {"Horsepower:HP", "Torque:Torque"}
                                                         Dim Title = Window.tabDyno.Controls.OfType(Of Label).Single(Function(Shown) Shown.Text = Caption.Split(":"c)(0))
@@ -349,6 +366,14 @@ Public Class JobTests
                                                         Dim Peak = Window.Chart5.Series(Caption.Split(":"c)(1)).Points.FindMaxValue()
                                                         Assert.Equal(Convert.ToInt64(Peak.YValues(0)) & " @ " & Peak.XValue & " RPM", Under.Text)
                                                     Next
+
+                                                    ' A field emptied during the run: its samples are skipped, and the
+                                                    ' run goes on and plots again once the field is filled in.
+                                                    Window.txtDynoWeight.Text = ""
+                                                    Dim Points = Power.Count, Time = Window.LastDynoMS
+                                                    Assert.True(Garleno.WaitFor(Function() Window.LastDynoMS > Time + 1000))
+                                                    Window.txtDynoWeight.Text = "3200"
+                                                    Assert.True(Garleno.WaitFor(Function() Power.Count > Points))
                                                 End Sub, Tab:="tabDyno"))
     End Sub
 
