@@ -5,7 +5,7 @@
 set -eu
 kind=${1:-elm}
 top=$(cd "$(dirname "$0")" && pwd)
-out=$top/003_garleno/src/bin/Debug/net48
+out=$top/garleno/src/bin/Debug/net48
 sim=$top/stubs/ObdSim/bin/Debug/net48/ObdSim.exe
 [ -f "$out/garleno.exe" ] && [ -f "$sim" ] || dotnet build "$top/garleno.slnx"
 cd "$out"
