@@ -423,8 +423,4 @@ Inherits System.Windows.Forms.Form
         dyno = 10
     End Enum
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
 End Class

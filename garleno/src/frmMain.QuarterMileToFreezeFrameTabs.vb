@@ -6,7 +6,7 @@ Partial Public Class frmMain
 
     Inherits System.Windows.Forms.Form
 
-    <System.Diagnostics.DebuggerStepThroughAttribute()> Private Sub InitializeComponentPart2()
+    <System.Diagnostics.DebuggerStepThroughAttribute()> Private Sub InitializeQuarterMileToFreezeFrameTabs()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmMain))
         Me.tabQuarterMile.Controls.Add(Me.picQS4)
         Me.tabQuarterMile.Controls.Add(Me.picQS1)

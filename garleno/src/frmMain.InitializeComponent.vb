@@ -935,9 +935,9 @@ Partial Public Class frmMain
         Me.tabQuarterMile.Controls.Add(Me.Label4)
         Me.tabQuarterMile.Controls.Add(Me.btnStartQuarterMile)
         Me.tabQuarterMile.Controls.Add(Me.picQS5)
-        Me.InitializeComponentPart2()
-        Me.InitializeComponentPart3()
-        Me.InitializeComponentPart4()
+        Me.InitializeQuarterMileToFreezeFrameTabs()
+        Me.InitializeGaugesAndChartSelectors()
+        Me.InitializeChartsAndDynoTabs()
 
     End Sub
 

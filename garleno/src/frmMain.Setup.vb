@@ -5,10 +5,6 @@ Imports iInterface
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
 #Region " Declarations "
 
     WithEvents OBDInterface As iOBDInterface
