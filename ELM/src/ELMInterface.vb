@@ -51,12 +51,10 @@ Public Class ELMInterface
         Return True
     End Function
     Public Function Disconnect() As Boolean Implements iInterface.iOBDInterface.Disconnect
-        Dim bRet As Boolean
         ' This only sets the flag. The read loop sees it on its next pass, closes and disposes the
         ' port, and ends.
         booGarlenoClosing = True
-        bRet = True
-        Return bRet
+        Return True
     End Function
     Public Function SendInput(ByVal iInput As String) As String Implements iInterface.iOBDInterface.SendInput
         ' Make sure the com port is open
@@ -508,13 +506,11 @@ Public Class ELMInterface
         End If
     End Function
     Private Function JustifyByte(ByVal Data As String) As String
-        Dim newData As String
         ' Convert.ToString(n, 2) drops leading zeros, so this pads on the left to eight digits and
         ' bit positions can be read by index. Example: 5 gives "101", padded to "00000101".
         ' Strings of eight or more characters come back unchanged.
         While Data.Length < 8
-            newData = "0" & Data
-            Data = newData
+            Data = "0" & Data
         End While
         Return Data
     End Function

@@ -15,7 +15,7 @@ Partial Public Class frmMain
             If Me.SaveFileDialog1.ShowDialog() = DialogResult.OK Then
                 ' Using closes the file also when the write fails.
                 Using oStream As StreamWriter = File.CreateText(Me.SaveFileDialog1.FileName)
-                    oStream.Write(Me.txtDataLog.Text.ToString)
+                    oStream.Write(Me.txtDataLog.Text)
                 End Using
             End If
         Catch ex As Exception
@@ -52,15 +52,11 @@ Partial Public Class frmMain
     Private Sub AddDataLog(ByVal Query As String, ByVal Value As String, ByVal IsMetric As Boolean)
         If Me.booDataLogOn Then
             'add to data log
-            Dim rtbDataLog As RichTextBox
-            rtbDataLog = Me.txtDataLog
-            With rtbDataLog
+            With Me.txtDataLog
                 .AppendText(Query & "," & Value & "," & IsMetric & "," & Now & vbNewLine)
-                ' WM_VSCROLL with SB_BOTTOM (7) scrolls the box to the end so the newest line
-                ' stays visible.
-                SendMessage(.Handle, WM_VSCROLL, 7, 0)
+                ' The box scrolls to the end so the newest line stays visible.
+                SendMessage(.Handle, WM_VSCROLL, SB_BOTTOM, 0)
             End With
-            rtbDataLog = Nothing
         End If
     End Sub
 

@@ -1346,7 +1346,7 @@ Partial Public Class frmMain
                                         If booZeroTo60Complete = False Then
                                             ' "##.###" drops leading zeros, so 6234 ms gives
                                             ' "6.234".
-                                            lblQT60.Text = CStr(Format((LastQuarterMS / 1000), "##.###"))
+                                            lblQT60.Text = Format((LastQuarterMS / 1000), "##.###")
                                             booZeroTo60Complete = True
                                         End If
                                     End If
@@ -1371,7 +1371,7 @@ Partial Public Class frmMain
                                                     SetQuartMileSpeedImages(strValue)
                                             End Select
 
-                                            lblQT4MT.Text = CStr(Format((LastQuarterMS / 1000), "##.###"))
+                                            lblQT4MT.Text = Format((LastQuarterMS / 1000), "##.###")
                                             ' The time is padded to a fixed width for the time
                                             ' images. For example, 9.87 s becomes "09.870".
                                             strValue = Format((LastQuarterMS / 1000), "00.000")
@@ -1392,7 +1392,7 @@ Partial Public Class frmMain
                                                     Case True
                                                         lblQT8MS.Text = Value & " KMH"
                                                 End Select
-                                                lblQT8MT.Text = CStr(Format((LastQuarterMS / 1000), "##.###"))
+                                                lblQT8MT.Text = Format((LastQuarterMS / 1000), "##.###")
                                                 booEightComplete = True
                                             End If
                                     End Select

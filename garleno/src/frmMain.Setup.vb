@@ -185,8 +185,8 @@ Partial Public Class frmMain
         ' ELM lines end with a lone CR, mOByDic's with CR LF; each shows as one line break.
         txtOutput.AppendText(Replace(Replace(Value, vbCrLf, vbCr), vbCr, vbLf))
 
-        ' A wParam of 7 is SB_BOTTOM, so the box scrolls to show the newest adapter traffic.
-        SendMessage(txtOutput.Handle, WM_VSCROLL, 7, 0)
+        ' The box scrolls to show the newest adapter traffic.
+        SendMessage(txtOutput.Handle, WM_VSCROLL, SB_BOTTOM, 0)
 
     End Sub
 
@@ -384,7 +384,7 @@ Partial Public Class frmMain
     Private Sub OBDInterface_MILStatusChanged(ByVal IsLampOn As Boolean, ByVal ErrorCodes As Integer) Handles OBDInterface.MILStatusChanged
 
         Dim thisAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetEntryAssembly
-        Dim sAssemblyName As String = thisAssembly.GetName.Name.ToString
+        Dim sAssemblyName As String = thisAssembly.GetName.Name
 
         ' update error count
         lblErrorCodeCount.Text = CType(ErrorCodes, String) & " Error Code(s)"

@@ -121,7 +121,7 @@ Module modShared
     Public Function LoadImage(ByVal ImageName As String) As Image
 
         Dim ExecutingAssembly As Assembly = Assembly.GetEntryAssembly()
-        Dim AssemblyID As String = ExecutingAssembly.GetName().Name.ToString()
+        Dim AssemblyID As String = ExecutingAssembly.GetName().Name
         Dim ImageStream As Stream
 
         ImageStream = ExecutingAssembly.GetManifestResourceStream(AssemblyID & "." & ImageName)
@@ -133,12 +133,8 @@ Module modShared
     Public Function LoadIcon(ByVal IconName As String) As Stream
 
         Dim ExecutingAssembly As Assembly = Assembly.GetEntryAssembly()
-        Dim AssemblyID As String = ExecutingAssembly.GetName().Name.ToString()
-        Dim ImageStream As Stream
-
-        ImageStream = ExecutingAssembly.GetManifestResourceStream(AssemblyID & "." & IconName)
-
-        LoadIcon = ImageStream
+        Dim AssemblyID As String = ExecutingAssembly.GetName().Name
+        LoadIcon = ExecutingAssembly.GetManifestResourceStream(AssemblyID & "." & IconName)
 
     End Function
 

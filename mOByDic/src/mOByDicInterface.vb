@@ -137,12 +137,8 @@ Public Class mOByDicInterface
 
         Try
 
-            Dim iWorkSystemCode As String
-
-            iWorkSystemCode = ToHex(SystemCode)
-
             ' The label is "mOBy" plus the code, e.g. SystemCode 2 gives "mOBy 02".
-            RaiseEvent QueryStatusCanged(True, "mOBy " & iWorkSystemCode)
+            RaiseEvent QueryStatusCanged(True, "mOBy " & ToHex(SystemCode))
 
             If COMPort.IsOpen = False Then InitializeCom()
 
@@ -173,11 +169,8 @@ Public Class mOByDicInterface
     Private Sub RequestPID(Mode As Byte, PID As Byte)
         Dim iData(1) As Byte
 
-        Dim iWorkSystemCode As String = ToHex(Mode)
-        Dim iWorkPID As String = ToHex(PID)
-
         ' The label is the four-digit address, e.g. mode 1 with PID 0x0C gives "010C".
-        RaiseEvent QueryStatusCanged(True, iWorkSystemCode & iWorkPID)
+        RaiseEvent QueryStatusCanged(True, ToHex(Mode) & ToHex(PID))
 
         If COMPort.IsOpen = False Then InitializeCom()
 
@@ -820,8 +813,8 @@ FunctionEnd:
     ''' </summary>
     Private Function StripString(iCurrentValue As String, iCode As String) As String
 
-        iCurrentValue = Replace(iCurrentValue, "" & vbCrLf & vbCrLf & ">", "")
-        iCurrentValue = Replace(iCurrentValue, "" & vbCr & vbCr & ">", "")
+        iCurrentValue = Replace(iCurrentValue, vbCrLf & vbCrLf & ">", "")
+        iCurrentValue = Replace(iCurrentValue, vbCr & vbCr & ">", "")
 
         iCurrentValue = Replace(iCurrentValue, iCode & vbCrLf, "")
         iCurrentValue = Replace(iCurrentValue, iCode & vbCr, "")
@@ -867,7 +860,7 @@ FunctionEnd:
 
     ''' <summary>
     ''' The address is mode plus PID in hex, and upper-casing lets "010c" match. 01 reads live data
-    ''' and 02 the freeze frame; the 0 or 1 argument converts to the Boolean parameter. An address
+    ''' and 02 the freeze frame. An address
     ''' not listed raises GetPIDCompleted with -54545454 and returns it as text.
     ''' </summary>
     Public Function GetPID(ByVal iPIDAddress As String) As String Implements iInterface.iOBDInterface.GetPID
@@ -878,122 +871,122 @@ FunctionEnd:
             Select Case iPIDAddress
 
                 Case "0104"
-                    Return Get0104(0)
+                    Return Get0104(False)
                 Case "0204"
-                    Return Get0104(1)
+                    Return Get0104(True)
 
                 Case "0105"
-                    Return Get0105(0)
+                    Return Get0105(False)
                 Case "0205"
-                    Return Get0105(1)
+                    Return Get0105(True)
 
                 Case "0106"
-                    Return Get0106(0)
+                    Return Get0106(False)
                 Case "0206"
-                    Return Get0106(1)
+                    Return Get0106(True)
 
                 Case "0107"
-                    Return Get0107(0)
+                    Return Get0107(False)
                 Case "0207"
-                    Return Get0107(1)
+                    Return Get0107(True)
 
                 Case "0108"
-                    Return Get0108(0)
+                    Return Get0108(False)
                 Case "0208"
-                    Return Get0108(1)
+                    Return Get0108(True)
 
                 Case "0109"
-                    Return Get0109(0)
+                    Return Get0109(False)
                 Case "0209"
-                    Return Get0109(1)
+                    Return Get0109(True)
 
                 Case "010A"
-                    Return Get010A(0)
+                    Return Get010A(False)
                 Case "020A"
-                    Return Get010A(1)
+                    Return Get010A(True)
 
                 Case "010B"
-                    Return Get010B(0)
+                    Return Get010B(False)
                 Case "020B"
-                    Return Get010B(1)
+                    Return Get010B(True)
 
                 Case "010C"
-                    Return Get010C(0)
+                    Return Get010C(False)
                 Case "020C"
-                    Return Get010C(1)
+                    Return Get010C(True)
 
                 Case "010D"
-                    Return Get010D(0)
+                    Return Get010D(False)
                 Case "020D"
-                    Return Get010D(1)
+                    Return Get010D(True)
 
                 Case "010E"
-                    Return Get010E(0)
+                    Return Get010E(False)
                 Case "020E"
-                    Return Get010E(1)
+                    Return Get010E(True)
 
                 Case "010F"
-                    Return Get010F(0)
+                    Return Get010F(False)
                 Case "020F"
-                    Return Get010F(1)
+                    Return Get010F(True)
 
                 Case "0110"
-                    Return Get0110(0)
+                    Return Get0110(False)
                 Case "0210"
-                    Return Get0110(1)
+                    Return Get0110(True)
 
                 Case "0111"
-                    Return Get0111(0)
+                    Return Get0111(False)
                 Case "0211"
-                    Return Get0111(1)
+                    Return Get0111(True)
 
                 Case "0114"
                     'Oxygen sensor Bank1 Sensor1
-                    Return Get0114(0)
+                    Return Get0114(False)
                 Case "0214"
-                    Return Get0114(1)
+                    Return Get0114(True)
 
                 Case "0115"
                     'Oxygen sensor Bank1 Sensor2
-                    Return Get0115(0)
+                    Return Get0115(False)
                 Case "0215"
-                    Return Get0115(1)
+                    Return Get0115(True)
 
                 Case "0116"
                     'Oxygen sensor Bank1 Sensor3
-                    Return Get0116(0)
+                    Return Get0116(False)
                 Case "0216"
-                    Return Get0116(1)
+                    Return Get0116(True)
 
                 Case "0117"
                     'Oxygen sensor Bank1 Sensor4
-                    Return Get0117(0)
+                    Return Get0117(False)
                 Case "0217"
-                    Return Get0117(1)
+                    Return Get0117(True)
 
                 Case "0118"
                     'Oxygen sensor Bank2 Sensor1
-                    Return Get0118(0)
+                    Return Get0118(False)
                 Case "0218"
-                    Return Get0118(1)
+                    Return Get0118(True)
 
                 Case "0119"
                     'Oxygen sensor Bank2 Sensor2
-                    Return Get0119(0)
+                    Return Get0119(False)
                 Case "0219"
-                    Return Get0119(1)
+                    Return Get0119(True)
 
                 Case "011A"
                     'Oxygen sensor Bank2 Sensor3
-                    Return Get011A(0)
+                    Return Get011A(False)
                 Case "021A"
-                    Return Get011A(1)
+                    Return Get011A(True)
 
                 Case "011B"
                     'Oxygen sensor Bank2 Sensor4
-                    Return Get011B(0)
+                    Return Get011B(False)
                 Case "021B"
-                    Return Get011B(1)
+                    Return Get011B(True)
 
             End Select
 
@@ -1052,7 +1045,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1116,7 +1109,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1179,7 +1172,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1243,7 +1236,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1306,7 +1299,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1369,7 +1362,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1432,7 +1425,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1495,7 +1488,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1561,7 +1554,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1628,7 +1621,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1690,7 +1683,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1755,7 +1748,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1822,7 +1815,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1889,7 +1882,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -1958,7 +1951,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2028,7 +2021,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2096,7 +2089,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2164,7 +2157,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2234,7 +2227,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2302,7 +2295,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2372,7 +2365,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2442,7 +2435,7 @@ FunctionEnd:
 
             iWorkString = strWorkingData
             If IsBadResult(iWorkString) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2520,7 +2513,7 @@ FunctionEnd:
 
             iData = strWorkingData
             If IsBadResult(iData) Then
-                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), CStr(-54545454))
+                RaiseEvent GetPIDCompleted(ToHex(iMode) & ToHex(iPID), "-54545454")
                 Return "-54545454"
             End If
 
@@ -2648,9 +2641,7 @@ FunctionEnd:
         If Val(iValueE) > 9 Then iValueE = Chr(Val(iValueE) + 55)
 
 
-        Dim iCode As String
-        iCode = iValueA & iValueB & iValueC & iValueD & iValueE
-        Return iCode
+        Return iValueA & iValueB & iValueC & iValueD & iValueE
 
     End Function
 
