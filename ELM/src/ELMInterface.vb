@@ -8,11 +8,11 @@ Imports System.Threading
 Public Class ELMInterface
     Implements iInterface.iOBDInterface
     Private WithEvents COMPort As SerialConnection
-    Public Event GetPIDCompleted(ByVal iResult As String, ByVal iPIDValue As String) Implements iInterface.iOBDInterface.GetPIDCompleted
+    Public Event GetPIDCompleted(ByVal iPIDAddress As String, ByVal iPIDValue As String) Implements iInterface.iOBDInterface.GetPIDCompleted
     Public Event QueryStatusCanged(ByVal iQuerying As Boolean, ByVal iStatusMessage As String) Implements iInterface.iOBDInterface.QueryStatusCanged
     Public Event ErrorReceived(ByVal iClass As String, ByVal iMethod As String, ByVal iException As Exception) Implements iInterface.iOBDInterface.ErrorReceived
     Public Event DataReceived(ByVal iData As String) Implements iInterface.iOBDInterface.DataReceived
-    Public Event MILStatusChanged(ByVal iMILOff As Boolean, ByVal iReadinessCode As Integer) Implements iInterface.iOBDInterface.MILStatusChanged
+    Public Event MILStatusChanged(ByVal iMILOn As Boolean, ByVal iCodeCount As Integer) Implements iInterface.iOBDInterface.MILStatusChanged
     Public Event ConnectionStatusChanged(ByVal iConnected As Boolean) Implements iInterface.iOBDInterface.ConnectionStatusChanged
     Private _COM As New COM.COMCLass
     Private WorkingThread As Thread

@@ -488,22 +488,21 @@ Partial Public Class frmMain
             iList = Replace(iList, "0", "Complete")
             iList = Replace(iList, "1", "Incomplete")
             iList = Replace(iList, "2", "Not Supported")
-            Dim itemrs(11) As String
-            ' The array length comes from Split, not from the declaration. A list with fewer than
-            ' 12 fields throws on the indexed reads below.
-            itemrs = Split(iList, ",")
-            Me.lstTestContinuous.Items(0) = ("Misfire Monitoring " & itemrs(0).ToString)
-            Me.lstTestContinuous.Items(1) = ("Fuel System Monitoring " & itemrs(1).ToString)
-            Me.lstTestContinuous.Items(2) = ("Components Monitoring " & itemrs(2).ToString)
+            Dim strResults() As String
+            ' A list with fewer than 12 fields throws on the indexed reads below.
+            strResults = Split(iList, ",")
+            Me.lstTestContinuous.Items(0) = ("Misfire Monitoring " & strResults(0))
+            Me.lstTestContinuous.Items(1) = ("Fuel System Monitoring " & strResults(1))
+            Me.lstTestContinuous.Items(2) = ("Components Monitoring " & strResults(2))
             ' Field 3 is never displayed. The non-continuous tests read fields 4 to 11.
-            Me.lstTestNonContinuous.Items(0) = ("Catalyst Monitoring " & itemrs(4).ToString)
-            Me.lstTestNonContinuous.Items(1) = ("Heated Catalyst Monitoring " & itemrs(5).ToString)
-            Me.lstTestNonContinuous.Items(2) = ("Evaporative System Monitoring " & itemrs(6).ToString)
-            Me.lstTestNonContinuous.Items(3) = ("Secondary Air System Monitoring " & itemrs(7).ToString)
-            Me.lstTestNonContinuous.Items(4) = ("A/C Refrigerant Monitoring " & itemrs(8).ToString)
-            Me.lstTestNonContinuous.Items(5) = ("Oxygen Sensor Monitoring " & itemrs(9).ToString)
-            Me.lstTestNonContinuous.Items(6) = ("Oxygen Sensor Heater Monitoring " & itemrs(10).ToString)
-            Me.lstTestNonContinuous.Items(7) = ("EGR System Monitoring " & itemrs(11).ToString)
+            Me.lstTestNonContinuous.Items(0) = ("Catalyst Monitoring " & strResults(4))
+            Me.lstTestNonContinuous.Items(1) = ("Heated Catalyst Monitoring " & strResults(5))
+            Me.lstTestNonContinuous.Items(2) = ("Evaporative System Monitoring " & strResults(6))
+            Me.lstTestNonContinuous.Items(3) = ("Secondary Air System Monitoring " & strResults(7))
+            Me.lstTestNonContinuous.Items(4) = ("A/C Refrigerant Monitoring " & strResults(8))
+            Me.lstTestNonContinuous.Items(5) = ("Oxygen Sensor Monitoring " & strResults(9))
+            Me.lstTestNonContinuous.Items(6) = ("Oxygen Sensor Heater Monitoring " & strResults(10))
+            Me.lstTestNonContinuous.Items(7) = ("EGR System Monitoring " & strResults(11))
         End If
     End Sub
 

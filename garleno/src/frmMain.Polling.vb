@@ -1299,7 +1299,7 @@ Partial Public Class frmMain
                     If booConnected = True Then
                         If booTimerWorking = False Then
                             Dim Distance As Double
-                            Dim Value, Value2 As Double
+                            Dim Value, SpeedMPH As Double
                             Dim strValue As String
                             Dim Ticks As Double
                             Dim MyTime As DateTime
@@ -1314,16 +1314,15 @@ Partial Public Class frmMain
                                     Value = 0
                                 End If
 
-                                ' Value2 holds the converted speed and stays 0 when the car is
-                                ' stopped.
-                                Value2 = 0
+                                ' SpeedMPH stays 0 when the car is stopped.
+                                SpeedMPH = 0
                                 If Value <> 0 Then
-                                    Value2 = DoConversion.ConvertValue(Value, Conversion.ConversionType.Speed)
+                                    SpeedMPH = DoConversion.ConvertValue(Value, Conversion.ConversionType.Speed)
                                 End If
 
                                 Select Case booMetric
                                     Case False
-                                        lblQTSpeed.Text = Value2 & " MPH"
+                                        lblQTSpeed.Text = SpeedMPH & " MPH"
                                     Case True
                                         lblQTSpeed.Text = Value & " KMH"
                                 End Select
@@ -1338,11 +1337,11 @@ Partial Public Class frmMain
                                     LastQuarterDistance = LastQuarterDistance + Distance
                                     LastQuarterMS = LastQuarterMS + Ticks
 
-                                    ' The 60 threshold is tested on the converted speed Value2 in
+                                    ' The 60 threshold is tested on the converted speed SpeedMPH in
                                     ' both unit modes. This time is the one at which the
                                     ' MPH-labelled speed reaches 60, even when speeds are shown in
                                     ' KMH. booZeroTo60Complete keeps it to one recording per run.
-                                    If Value2 >= 60 Then
+                                    If SpeedMPH >= 60 Then
                                         If booZeroTo60Complete = False Then
                                             ' "##.###" drops leading zeros, so 6234 ms gives
                                             ' "6.234".
@@ -1359,11 +1358,11 @@ Partial Public Class frmMain
                                         Case Is > 1320
                                             Select Case booMetric
                                                 Case False
-                                                    lblQT4MS.Text = Value2 & " MPH"
+                                                    lblQT4MS.Text = SpeedMPH & " MPH"
                                                     ' "000.00" pads the speed to a fixed width for
                                                     ' SetQuartMileSpeedImages. For example, 98.5 becomes
                                                     ' "098.50".
-                                                    strValue = Format(Value2, "000.00")
+                                                    strValue = Format(SpeedMPH, "000.00")
                                                     SetQuartMileSpeedImages(strValue)
                                                 Case True
                                                     lblQT4MS.Text = Value & " KMH"
@@ -1388,7 +1387,7 @@ Partial Public Class frmMain
                                             If booEightComplete = False Then
                                                 Select Case booMetric
                                                     Case False
-                                                        lblQT8MS.Text = Value2 & " MPH"
+                                                        lblQT8MS.Text = SpeedMPH & " MPH"
                                                     Case True
                                                         lblQT8MS.Text = Value & " KMH"
                                                 End Select

@@ -192,10 +192,10 @@ Partial Public Class frmMain
 
     Private Sub mnuCOMSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCOMSettings.Click
 
-        Dim frmC As New frmCOM()
+        Dim formCOM As New frmCOM()
 
-        frmC.Owner = Me
-        frmC.ShowDialog()
+        formCOM.Owner = Me
+        formCOM.ShowDialog()
 
         ' Settings are pushed again however the dialog was closed.
         Call UpdateCOMSettings()
@@ -371,9 +371,9 @@ Partial Public Class frmMain
 
     Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
 
-        Dim frmX As New frmAbout()
-        frmX.Owner = Me
-        frmX.ShowDialog()
+        Dim formAbout As New frmAbout()
+        formAbout.Owner = Me
+        formAbout.ShowDialog()
 
     End Sub
 

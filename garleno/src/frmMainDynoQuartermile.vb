@@ -311,7 +311,7 @@ Inherits System.Windows.Forms.Form
 
         Dim FtSec2 As Double
         Dim Force As Double
-        Dim Newy, Newx As Double
+        Dim TireCircumference, WheelTorque As Double
 
         FtSec2 = distance * 2 / (time * time)
 
@@ -319,29 +319,29 @@ Inherits System.Windows.Forms.Form
 
         aspectratio = aspectratio / 100
 
-        Dim TireDia As Double
-        Dim Newr As Double
-        Dim RPS As Double
+        Dim TireRadius As Double
+        Dim TireDiameter As Double
+        Dim WheelRPM As Double
 
         'again, all measurements are in inches here 
-        TireDia = ((tirewidth * aspectratio) / 25.4) + (wheeldiameter / 2)
+        TireRadius = ((tirewidth * aspectratio) / 25.4) + (wheeldiameter / 2)
 
 
         'we're using feet, so, change inches to feet 
-        TireDia = TireDia / 12
+        TireRadius = TireRadius / 12
 
-        Newr = TireDia * 2
+        TireDiameter = TireRadius * 2
 
-        Newx = Force * TireDia
+        WheelTorque = Force * TireRadius
 
         'now, to get the velocity from speed.  We figure that the tire is traveling a distance... 
         'the circumference... in that time to get that speed... revolutions per minute! 
         'so, to get the circumference, multiply by pi... 
-        Newy = Newr * Math.PI
+        TireCircumference = TireDiameter * Math.PI
 
-        RPS = speed * 5280 / 60 / (Newy)
+        WheelRPM = speed * 5280 / 60 / (TireCircumference)
 
-        GetHorsepower.HP = (Newx * RPS) / 5252
+        GetHorsepower.HP = (WheelTorque * WheelRPM) / 5252
         GetHorsepower.Torque = (5252 * GetHorsepower.HP) / EngineRPM
 
     End Function

@@ -120,11 +120,11 @@ Module modShared
 
     Public Function LoadImage(ByVal ImageName As String) As Image
 
-        Dim ExecutingAssembly As Assembly = Assembly.GetEntryAssembly()
-        Dim AssemblyID As String = ExecutingAssembly.GetName().Name
+        Dim EntryAssembly As Assembly = Assembly.GetEntryAssembly()
+        Dim AssemblyID As String = EntryAssembly.GetName().Name
         Dim ImageStream As Stream
 
-        ImageStream = ExecutingAssembly.GetManifestResourceStream(AssemblyID & "." & ImageName)
+        ImageStream = EntryAssembly.GetManifestResourceStream(AssemblyID & "." & ImageName)
 
         LoadImage = Image.FromStream(ImageStream)
 
@@ -132,9 +132,9 @@ Module modShared
 
     Public Function LoadIcon(ByVal IconName As String) As Stream
 
-        Dim ExecutingAssembly As Assembly = Assembly.GetEntryAssembly()
-        Dim AssemblyID As String = ExecutingAssembly.GetName().Name
-        LoadIcon = ExecutingAssembly.GetManifestResourceStream(AssemblyID & "." & IconName)
+        Dim EntryAssembly As Assembly = Assembly.GetEntryAssembly()
+        Dim AssemblyID As String = EntryAssembly.GetName().Name
+        LoadIcon = EntryAssembly.GetManifestResourceStream(AssemblyID & "." & IconName)
 
     End Function
 

@@ -193,10 +193,10 @@ Public Class mOByDicInterface
     Private Sub SerialReadLoop()
 
         Do Until booGarlenoClosing
-            ' LongBA holds 100 bytes, so a 02 frame may announce at most 100 data bytes. A larger
+            ' ReplyBytes holds 100 bytes, so a 02 frame may announce at most 100 data bytes. A larger
             ' count throws inside the Try, the Catch swallows it, and the pending query then ends
             ' only through the 15 second idle timeout.
-            Dim LongBA(99) As Int32
+            Dim ReplyBytes(99) As Int32
             Dim oneByte As Int32
             Dim IntByte As Integer
             Dim FunctionNumber As String
@@ -222,9 +222,9 @@ Public Class mOByDicInterface
                                 booFoundEnd = True
                                 RaiseEvent QueryStatusCanged(False, "")
                             Case "05" 'Echo, Used to 'Set'
-                                LongBA(0) = -1
-                                Do Until LongBA(0) <> -1
-                                    LongBA(0) = COMPort.ReadByte
+                                ReplyBytes(0) = -1
+                                Do Until ReplyBytes(0) <> -1
+                                    ReplyBytes(0) = COMPort.ReadByte
                                     ' Timeouts count from WriteTime of the last request: 3 seconds
                                     ' for the two bytes after 05, and 15 seconds for 02 frames and
                                     ' while idle. They only fire while a query is pending, and
@@ -236,9 +236,9 @@ Public Class mOByDicInterface
                                         GoTo FunctionEnd
                                     End If
                                 Loop
-                                LongBA(1) = -1
-                                Do Until LongBA(1) <> -1
-                                    LongBA(1) = COMPort.ReadByte
+                                ReplyBytes(1) = -1
+                                Do Until ReplyBytes(1) <> -1
+                                    ReplyBytes(1) = COMPort.ReadByte
                                     If DateDiff(DateInterval.Second, WriteTime, Now) > 3 And booFoundEnd = False Then
                                         RaiseEvent ConnectionStatusChanged(False)
                                         strWorkingData = "TIMEOUT"
@@ -247,9 +247,9 @@ Public Class mOByDicInterface
                                     End If
                                 Loop
                                 ' For example, 05 followed by 12 34 gives strWorkingData "12 34".
-                                strWorkingData = ToHex(LongBA(0))
+                                strWorkingData = ToHex(ReplyBytes(0))
 
-                                strWorkingData = strWorkingData & " " & ToHex(LongBA(1))
+                                strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(1))
 
                                 booFoundEnd = True
                                 RaiseEvent QueryStatusCanged(False, "")
@@ -279,13 +279,13 @@ Public Class mOByDicInterface
                                     ' is, so they are zeroed first. Bytes the adapter did not send
                                     ' read as 00.
                                     For IntByte = 0 To 10
-                                        LongBA(IntByte) = 0
+                                        ReplyBytes(IntByte) = 0
                                     Next
 
                                     For IntByte = 0 To NumberOfDataBytes - 1
-                                        LongBA(IntByte) = COMPort.ReadByte
-                                        While LongBA(IntByte) = -1
-                                            LongBA(IntByte) = COMPort.ReadByte
+                                        ReplyBytes(IntByte) = COMPort.ReadByte
+                                        While ReplyBytes(IntByte) = -1
+                                            ReplyBytes(IntByte) = COMPort.ReadByte
                                             If DateDiff(DateInterval.Second, WriteTime, Now) > 15 And booFoundEnd = False Then
                                                 RaiseEvent ConnectionStatusChanged(False)
                                                 strWorkingData = "TIMEOUT"
@@ -301,24 +301,24 @@ Public Class mOByDicInterface
                                     ' byte 4 echoes the PID. Six bytes are always joined. For
                                     ' example, an RPM reply carrying 1A F8 and nothing after it
                                     ' yields "1A F8 00 00 00 00".
-                                    FunctionNumber = ToHex(LongBA(3))
+                                    FunctionNumber = ToHex(ReplyBytes(3))
 
                                     If FunctionNumber = "43" Then
-                                        strWorkingData = ToHex(LongBA(4))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(5))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(6))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(7))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(8))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(9))
+                                        strWorkingData = ToHex(ReplyBytes(4))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(5))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(6))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(7))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(8))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(9))
 
                                     Else
 
-                                        strWorkingData = ToHex(LongBA(5))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(6))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(7))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(8))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(9))
-                                        strWorkingData = strWorkingData & " " & ToHex(LongBA(10))
+                                        strWorkingData = ToHex(ReplyBytes(5))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(6))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(7))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(8))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(9))
+                                        strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(10))
 
                                     End If
 
@@ -2464,7 +2464,7 @@ FunctionEnd:
 #Region "Get"
 
     ''' <summary>
-    ''' Live codes use mode 03, and the freeze-frame code uses mode 01 PID 02. Codes are joined by
+    ''' Live codes use mode 03, and the freeze-frame code uses mode 02 PID 02. Codes are joined by
     ''' commas, e.g. "P0133,P0420".
     ''' </summary>
     Private Function GetErrorCodes(ByVal IFreezeFrame As Boolean) As String Implements iInterface.iOBDInterface.GetErrorCodes
