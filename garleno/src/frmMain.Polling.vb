@@ -148,7 +148,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Get Fuel Trim
+                            'Short Term Fuel Trim Bank One
                             If TabControl1.SelectedTab.Name <> "tabMain" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk0106.Checked = True Then
                                 Try
@@ -163,7 +163,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Get O2 Senserimos
+                            'Long Term Fuel Trim Bank One
                             If TabControl1.SelectedTab.Name <> "tabMain" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk0107.Checked = True Then
                                 Try
@@ -178,7 +178,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Short Term Fuel Trim
+                            'Short Term Fuel Trim Bank Two
                             If TabControl1.SelectedTab.Name <> "tabMain" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk0108.Checked = True Then
                                 Try
@@ -193,7 +193,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Long Term Fuel Trim
+                            'Long Term Fuel Trim Bank Two
                             If TabControl1.SelectedTab.Name <> "tabMain" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk0109.Checked = True Then
                                 Try
@@ -457,7 +457,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Get Run Time Ignition started
+                            'Get Oxygen Sensor Voltage
                             If TabControl1.SelectedTab.Name <> "tabMain" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk011B.Checked = True Then
                                 Try
@@ -837,7 +837,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Short Term Fuel Trim
+                            'Short Term Fuel Trim Bank One
                             If TabControl1.SelectedTab.Name <> "tabFreezeFrame" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk0206.Checked = True Then
                                 Try
@@ -852,7 +852,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Long Term Fuel Trim
+                            'Long Term Fuel Trim Bank One
                             If TabControl1.SelectedTab.Name <> "tabFreezeFrame" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk0207.Checked = True Then
                                 Try
@@ -867,7 +867,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Get Fuel Trim
+                            'Short Term Fuel Trim Bank Two
                             If TabControl1.SelectedTab.Name <> "tabFreezeFrame" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk0208.Checked = True Then
                                 Try
@@ -882,7 +882,7 @@ Partial Public Class frmMain
                                 End Try
                             End If
 
-                            'Get O2 Senserimos
+                            'Long Term Fuel Trim Bank Two
                             If TabControl1.SelectedTab.Name <> "tabFreezeFrame" Or booConnected = False Then booTimerWorking = False : Exit Select
                             If chk0209.Checked = True Then
                                 Try

@@ -1387,7 +1387,7 @@ FunctionEnd:
     End Function
 
     Private Function Get010A(ByVal iFreezeFrame As Boolean) As String
-        '01 Fuel pressure(kPa)
+        '01 0A Fuel pressure(kPa)
 
         Dim iMode As Byte
         Dim iPID As Byte = &HA
@@ -1450,7 +1450,7 @@ FunctionEnd:
     End Function
 
     Private Function Get010B(ByVal iFreezeFrame As Boolean) As String
-        '01 Intake manifold absolute pressure(kPa)
+        '01 0B Intake manifold absolute pressure(kPa)
 
         Dim iMode As Byte
         Dim iPID As Byte = &HB
@@ -1512,7 +1512,7 @@ FunctionEnd:
     End Function
 
     Private Function Get010C(ByVal iFreezeFrame As Boolean) As String
-        '01 12 Engine RPM(rpm)
+        '01 0C Engine RPM(rpm)
 
         Dim iMode As Byte
         Dim iPID As Byte = &HC
@@ -1583,7 +1583,7 @@ FunctionEnd:
     End Function
 
     Private Function Get010D(ByVal iFreezeFrame As Boolean) As String
-        '01 13 Vehicle speed(km/h)
+        '01 0D Vehicle speed(km/h)
 
         Dim iMode As Byte
         Dim iPID As Byte = &HD
@@ -1645,7 +1645,7 @@ FunctionEnd:
     End Function
 
     Private Function Get010E(ByVal iFreezeFrame As Boolean) As String
-        '01 14 Timing advance (BTDC)(°)
+        '01 0E Timing advance (BTDC)(°)
 
         Dim iMode As Byte
         Dim iPID As Byte = &HE
@@ -1710,7 +1710,7 @@ FunctionEnd:
     End Function
 
     Private Function Get010F(ByVal iFreezeFrame As Boolean) As String
-        '01 15 Intake air temperature (°C)
+        '01 0F Intake air temperature (°C)
 
         Dim iMode As Byte
         Dim iPID As Byte = &HF
