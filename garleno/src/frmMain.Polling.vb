@@ -789,8 +789,7 @@ Partial Public Class frmMain
                         End If
                     End If
 
-                ' Nothing is polled in the datalog state. VB Select Case does not fall through, so
-                ' this case does not share the freeze-frame code below it.
+                ' Nothing is polled in the datalog state.
                 Case frmMain.AppStatus.datalog
                 Case frmMain.AppStatus.freezeframe
                     ' This uses the same per-reading pattern as the main screen, on the 02xx

@@ -7,11 +7,6 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
 
-    ''' <summary>
-    ''' Every control here is declared WithEvents, so a Handles clause on a form method follows
-    ''' whatever object the field holds. Assigning a new object moves the handlers to it, and
-    ''' assigning Nothing detaches them.
-    ''' </summary>
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents chkGauge2 As System.Windows.Forms.CheckBox
     Friend WithEvents chkGauge7 As System.Windows.Forms.CheckBox
@@ -25,9 +20,6 @@ Partial Public Class frmMain
     Friend WithEvents lstTestContinuous As System.Windows.Forms.ListBox
     Friend WithEvents lstTestNonContinuous As System.Windows.Forms.ListBox
     Friend WithEvents chk0101 As System.Windows.Forms.CheckBox
-    ''' <summary>
-    ''' A StatusBarPanel is drawn only when the StatusBar that holds it has ShowPanels set to True.
-    ''' </summary>
     Friend WithEvents pnlDataLogStatus As System.Windows.Forms.StatusBarPanel
     Friend WithEvents pnlMeasurement As System.Windows.Forms.StatusBarPanel
     Friend WithEvents mnuOpenConnection As System.Windows.Forms.MenuItem
@@ -217,11 +209,6 @@ Partial Public Class frmMain
 
     'Charting Variables
     Private ChartTick As Integer
-    ''' <summary>
-    ''' Each counter is a separate field, so one chart's count moves without touching the others.
-    ''' All of them start at 0. If checked integer arithmetic is on, an Integer counter throws
-    ''' OverflowException past 2,147,483,647. At 10 ticks a second that takes about 6.8 years.
-    ''' </summary>
     Private ChartTick2 As Integer
     Private ChartTick3 As Integer
     Private ChartTick4 As Integer
@@ -237,53 +224,26 @@ Partial Public Class frmMain
 
     'Quarter Mile Code
     Private booQuarterMileStarted As Boolean
-    ''' <summary>
-    ''' These Doubles start at 0.0 until assigned, so a distance or speed read before a run begins
-    ''' is zero, not stale.
-    ''' </summary>
     Private TotalQuarterTime As Double
     Private LastQuarterDistance As Double
     Private LastQuarterMS As Double
-    ''' <summary>
-    ''' A Date field starts at Date.MinValue. An elapsed time taken from it before it is set comes
-    ''' out as a span of thousands of years.
-    ''' </summary>
     Private LastQuarterTime As Date
-    ''' <summary>
-    ''' Both flags start False, like every Boolean field.
-    ''' </summary>
     Private booEightComplete As Boolean
     Private booZeroTo60Complete As Boolean
 
     'If the Dyno Code is running
     Public LastDynoTime As Date
-    ''' <summary>
-    ''' These fields are Public, so code outside this form can read and change the dyno state.
-    ''' LastDynoTime also starts at Date.MinValue until assigned.
-    ''' </summary>
     Public LastDynoKMH As Double
     Public LastDynoMPH As Double
     Public LastDynoMS As Double
     Public LastDynoDistance As Double
     Public LastDynoMaxRPM As Double
     Public LastDynoPlot As Boolean
-    ''' <summary>
-    ''' Both start at 0.0 until assigned.
-    ''' </summary>
     Public MaxDynoHP As Double
     Public MaxDynoTorque As Double
     Public booQueryOnRPM As Boolean  'If query values are updated
-    ''' <summary>
-    ''' booDynoStarted is Public while booQuarterMileStarted is Private, so only the dyno flag can
-    ''' be changed from outside this form.
-    ''' </summary>
     Public booDynoStarted As Boolean
 
-    ''' <summary>
-    ''' Auto lets the runtime pick the ANSI or Unicode export of user32 for the platform. The scroll
-    ''' message carries no text, so either export behaves the same. This is Private, so only this
-    ''' form can call it; hwnd takes a control's Handle, and wParam takes the scroll code.
-    ''' </summary>
     Private Declare Auto Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
 End Class
