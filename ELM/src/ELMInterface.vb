@@ -9,7 +9,7 @@ Public Class ELMInterface
     Implements iInterface.iOBDInterface
     Private WithEvents COMPort As SerialConnection
     Public Event GetPIDCompleted(ByVal iPIDAddress As String, ByVal iPIDValue As String) Implements iInterface.iOBDInterface.GetPIDCompleted
-    Public Event QueryStatusCanged(ByVal iQuerying As Boolean, ByVal iStatusMessage As String) Implements iInterface.iOBDInterface.QueryStatusCanged
+    Public Event QueryStatusChanged(ByVal iQuerying As Boolean, ByVal iStatusMessage As String) Implements iInterface.iOBDInterface.QueryStatusChanged
     Public Event ErrorReceived(ByVal iClass As String, ByVal iMethod As String, ByVal iException As Exception) Implements iInterface.iOBDInterface.ErrorReceived
     Public Event DataReceived(ByVal iData As String) Implements iInterface.iOBDInterface.DataReceived
     Public Event MILStatusChanged(ByVal iMILOn As Boolean, ByVal iCodeCount As Integer) Implements iInterface.iOBDInterface.MILStatusChanged
@@ -60,7 +60,7 @@ Public Class ELMInterface
         ' Make sure the com port is open
         ' If the connection is reset, the port won't be
         ' open and adb will blow.
-        RaiseEvent QueryStatusCanged(True, iInput)
+        RaiseEvent QueryStatusChanged(True, iInput)
         If Not COMPort.IsOpen Then
             InitializeCom()
         End If
@@ -93,7 +93,7 @@ Public Class ELMInterface
                         If InStr(strWorkingData, ">") > 0 Then
                             booFoundEnd = True
                             ' A Result has been found
-                            RaiseEvent QueryStatusCanged(False, "")
+                            RaiseEvent QueryStatusChanged(False, "")
                         End If
                         ' Listeners get each raw chunk as it arrives, not the accumulated reply.
                         RaiseEvent DataReceived(strData)

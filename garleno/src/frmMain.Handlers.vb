@@ -30,9 +30,9 @@ Partial Public Class frmMain
     ''' <summary>
     ''' When the query stops, only the icon changes, so the panel keeps showing the last query name.
     ''' </summary>
-    Private Sub OBDInterface_QueryStatusCanged(ByVal Started As Boolean, ByVal Value As String) Handles OBDInterface.QueryStatusCanged
+    Private Sub OBDInterface_QueryStatusChanged(ByVal Started As Boolean, ByVal Value As String) Handles OBDInterface.QueryStatusChanged
         ' Raised on the driver's reading thread too: the window's own thread does the work.
-        If InvokeRequired Then BeginInvoke(New Action(Of Boolean, String)(AddressOf OBDInterface_QueryStatusCanged), Started, Value) : Exit Sub
+        If InvokeRequired Then BeginInvoke(New Action(Of Boolean, String)(AddressOf OBDInterface_QueryStatusChanged), Started, Value) : Exit Sub
         'handle status change
         ' The icon replaced is disposed, as each query makes a new one.
         Dim OldIcon As System.Drawing.Icon = Me.pnlCurrentFunction.Icon

@@ -5,7 +5,7 @@
 Public Interface iOBDInterface
 
     Event GetPIDCompleted(ByVal iPIDAddress As String, ByVal iValue As String)
-    Event QueryStatusCanged(ByVal iStarted As Boolean, ByVal iValue As String)
+    Event QueryStatusChanged(ByVal iStarted As Boolean, ByVal iValue As String)
     Event ErrorReceived(ByVal iClass As String, ByVal iMethod As String, ByVal iException As Exception)
     Event DataReceived(ByVal iValue As String)
     Event MILStatusChanged(ByVal iIsLampOn As Boolean, ByVal iErrorCodes As Integer)

@@ -11,7 +11,7 @@ Public Class mOByDicInterface
     Public Event ConnectionStatusChanged(connectionUp As Boolean) Implements iInterface.iOBDInterface.ConnectionStatusChanged
     Public Event DataReceived(iNewText As String) Implements iInterface.iOBDInterface.DataReceived
     Public Event MILStatusChanged(MILOn As Boolean, DTCQty As Integer) Implements iInterface.iOBDInterface.MILStatusChanged
-    Public Event QueryStatusCanged(Activite As Boolean, PIDAddress As String) Implements iInterface.iOBDInterface.QueryStatusCanged
+    Public Event QueryStatusChanged(Active As Boolean, PIDAddress As String) Implements iInterface.iOBDInterface.QueryStatusChanged
     Private WithEvents COMPort As SerialConnection
     Public Event GetPIDCompleted(PIDAddress As String, PIDValue As String) Implements iInterface.iOBDInterface.GetPIDCompleted
     Public Event ErrorReceived(iClass As String, iMethod As String, iException As Exception) Implements iInterface.iOBDInterface.ErrorReceived
@@ -138,7 +138,7 @@ Public Class mOByDicInterface
         Try
 
             ' The label is "mOBy" plus the code, e.g. SystemCode 2 gives "mOBy 02".
-            RaiseEvent QueryStatusCanged(True, "mOBy " & ToHex(SystemCode))
+            RaiseEvent QueryStatusChanged(True, "mOBy " & ToHex(SystemCode))
 
             If COMPort.IsOpen = False Then InitializeCom()
 
@@ -170,7 +170,7 @@ Public Class mOByDicInterface
         Dim iData(1) As Byte
 
         ' The label is the four-digit address, e.g. mode 1 with PID 0x0C gives "010C".
-        RaiseEvent QueryStatusCanged(True, ToHex(Mode) & ToHex(PID))
+        RaiseEvent QueryStatusChanged(True, ToHex(Mode) & ToHex(PID))
 
         If COMPort.IsOpen = False Then InitializeCom()
 
@@ -220,7 +220,7 @@ Public Class mOByDicInterface
                         Select Case strWorkingData
                             Case "06" 'ALl Done for a Query
                                 booFoundEnd = True
-                                RaiseEvent QueryStatusCanged(False, "")
+                                RaiseEvent QueryStatusChanged(False, "")
                             Case "05" 'Echo, Used to 'Set'
                                 ReplyBytes(0) = -1
                                 Do Until ReplyBytes(0) <> -1
@@ -252,7 +252,7 @@ Public Class mOByDicInterface
                                 strWorkingData = strWorkingData & " " & ToHex(ReplyBytes(1))
 
                                 booFoundEnd = True
-                                RaiseEvent QueryStatusCanged(False, "")
+                                RaiseEvent QueryStatusChanged(False, "")
                                 RaiseEvent DataReceived("mOByDic > " & strWorkingData & vbCrLf & vbCrLf)
 
                             Case "02" 'ALl Data Returned
@@ -324,7 +324,7 @@ Public Class mOByDicInterface
 
 
                                     booFoundEnd = True
-                                    RaiseEvent QueryStatusCanged(False, "")
+                                    RaiseEvent QueryStatusChanged(False, "")
                                     RaiseEvent DataReceived("mOByDic > " & strWorkingData & vbCrLf & vbCrLf)
                                 End If
 
