@@ -102,7 +102,7 @@ Public Class ELMInterface
                         ' after the last write with no prompt, the buffer becomes "TIMEOUT" and
                         ' the flag is set. That releases waiting callers, and IsBadResult then
                         ' rejects the reply.
-                        If DateDiff(DateInterval.Second, WriteTime, Now) > 3 And booFoundEnd = False Then
+                        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
                             ' Timeout occured
                             RaiseEvent ConnectionStatusChanged(False)
                             strWorkingData = "TIMEOUT"
@@ -120,7 +120,7 @@ Public Class ELMInterface
                     End If
                 End If
             Catch ex As Exception
-                If DateDiff(DateInterval.Second, WriteTime, Now) > 3 And booFoundEnd = False Then
+                If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
                     RaiseEvent ConnectionStatusChanged(False)
                     strWorkingData = "TIMEOUT"
                     booFoundEnd = True

@@ -229,7 +229,7 @@ Public Class mOByDicInterface
                                     ' for the two bytes after 05, and 15 seconds for 02 frames and
                                     ' while idle. They only fire while a query is pending, and
                                     ' they report the link down through ConnectionStatusChanged.
-                                    If DateDiff(DateInterval.Second, WriteTime, Now) > 3 And booFoundEnd = False Then
+                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
                                         RaiseEvent ConnectionStatusChanged(False)
                                         strWorkingData = "TIMEOUT"
                                         booFoundEnd = True
@@ -239,7 +239,7 @@ Public Class mOByDicInterface
                                 ReplyBytes(1) = -1
                                 Do Until ReplyBytes(1) <> -1
                                     ReplyBytes(1) = COMPort.ReadByte
-                                    If DateDiff(DateInterval.Second, WriteTime, Now) > 3 And booFoundEnd = False Then
+                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
                                         RaiseEvent ConnectionStatusChanged(False)
                                         strWorkingData = "TIMEOUT"
                                         booFoundEnd = True
@@ -259,7 +259,7 @@ Public Class mOByDicInterface
                                 NumberOfDataBytes = -1
                                 Do Until NumberOfDataBytes <> -1
                                     NumberOfDataBytes = COMPort.ReadByte
-                                    If DateDiff(DateInterval.Second, WriteTime, Now) > 15 And booFoundEnd = False Then
+                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
                                         RaiseEvent ConnectionStatusChanged(False)
                                         strWorkingData = "TIMEOUT"
                                         booFoundEnd = True
@@ -286,7 +286,7 @@ Public Class mOByDicInterface
                                         ReplyBytes(IntByte) = COMPort.ReadByte
                                         While ReplyBytes(IntByte) = -1
                                             ReplyBytes(IntByte) = COMPort.ReadByte
-                                            If DateDiff(DateInterval.Second, WriteTime, Now) > 15 And booFoundEnd = False Then
+                                            If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
                                                 RaiseEvent ConnectionStatusChanged(False)
                                                 strWorkingData = "TIMEOUT"
                                                 booFoundEnd = True
@@ -338,7 +338,7 @@ Public Class mOByDicInterface
 FunctionEnd:
                     Else
                         ' While no byte arrives, a pending query still ends after 15 seconds.
-                        If DateDiff(DateInterval.Second, WriteTime, Now) > 15 And booFoundEnd = False Then
+                        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
                             RaiseEvent ConnectionStatusChanged(False)
                             strWorkingData = "TIMEOUT"
                             booFoundEnd = True
@@ -358,7 +358,7 @@ FunctionEnd:
             Catch ex As Exception
                 ' A read that throws on every pass (the device gone while the port still reads as
                 ' open) still ends a pending query after 15 seconds.
-                If DateDiff(DateInterval.Second, WriteTime, Now) > 15 And booFoundEnd = False Then
+                If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
                     RaiseEvent ConnectionStatusChanged(False)
                     strWorkingData = "TIMEOUT"
                     booFoundEnd = True
