@@ -102,12 +102,7 @@ Public Class ELMInterface
                         ' after the last write with no prompt, the buffer becomes "TIMEOUT" and
                         ' the flag is set. That releases waiting callers, and IsBadResult then
                         ' rejects the reply.
-                        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
-                            ' Timeout occured
-                            RaiseEvent ConnectionStatusChanged(False)
-                            strWorkingData = "TIMEOUT"
-                            booFoundEnd = True
-                        End If
+                        EndIfTimedOut(3)
                     End If
                 Else
                     ' booDisconnected makes the "DISCONNECT" result and its event fire once per
@@ -120,11 +115,7 @@ Public Class ELMInterface
                     End If
                 End If
             Catch ex As Exception
-                If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
-                    RaiseEvent ConnectionStatusChanged(False)
-                    strWorkingData = "TIMEOUT"
-                    booFoundEnd = True
-                End If
+                EndIfTimedOut(3)
             End Try
         End While
         ' Disposes all serial events
@@ -134,6 +125,17 @@ Public Class ELMInterface
         COMPort.Dispose()
         ' After the loop ends, COMPort is Nothing.
         COMPort = Nothing
+    End Sub
+    ''' <summary>
+    ''' Ends a pending request as TIMEOUT once more than Seconds have passed since the last write,
+    ''' and reports the link down.
+    ''' </summary>
+    Private Sub EndIfTimedOut(ByVal Seconds As Integer)
+        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > Seconds Then
+            RaiseEvent ConnectionStatusChanged(False)
+            strWorkingData = "TIMEOUT"
+            booFoundEnd = True
+        End If
     End Sub
     Private Sub InitializeCom()
         Dim iCOMState As System.Threading.ThreadState

@@ -229,22 +229,12 @@ Public Class mOByDicInterface
                                     ' for the two bytes after 05, and 15 seconds for 02 frames and
                                     ' while idle. They only fire while a query is pending, and
                                     ' they report the link down through ConnectionStatusChanged.
-                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
-                                        RaiseEvent ConnectionStatusChanged(False)
-                                        strWorkingData = "TIMEOUT"
-                                        booFoundEnd = True
-                                        GoTo FunctionEnd
-                                    End If
+                                    If EndIfTimedOut(3) Then GoTo FunctionEnd
                                 Loop
                                 ReplyBytes(1) = -1
                                 Do Until ReplyBytes(1) <> -1
                                     ReplyBytes(1) = COMPort.ReadByte
-                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
-                                        RaiseEvent ConnectionStatusChanged(False)
-                                        strWorkingData = "TIMEOUT"
-                                        booFoundEnd = True
-                                        GoTo FunctionEnd
-                                    End If
+                                    If EndIfTimedOut(3) Then GoTo FunctionEnd
                                 Loop
                                 ' For example, 05 followed by 12 34 gives strWorkingData "12 34".
                                 strWorkingData = ToHex(ReplyBytes(0))
@@ -259,12 +249,7 @@ Public Class mOByDicInterface
                                 NumberOfDataBytes = -1
                                 Do Until NumberOfDataBytes <> -1
                                     NumberOfDataBytes = COMPort.ReadByte
-                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
-                                        RaiseEvent ConnectionStatusChanged(False)
-                                        strWorkingData = "TIMEOUT"
-                                        booFoundEnd = True
-                                        GoTo FunctionEnd
-                                    End If
+                                    If EndIfTimedOut(15) Then GoTo FunctionEnd
                                 Loop
 
                                 ' A length byte of 0 gives NO DATA, which IsBadResult treats as a
@@ -286,12 +271,7 @@ Public Class mOByDicInterface
                                         ReplyBytes(IntByte) = COMPort.ReadByte
                                         While ReplyBytes(IntByte) = -1
                                             ReplyBytes(IntByte) = COMPort.ReadByte
-                                            If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
-                                                RaiseEvent ConnectionStatusChanged(False)
-                                                strWorkingData = "TIMEOUT"
-                                                booFoundEnd = True
-                                                GoTo FunctionEnd
-                                            End If
+                                            If EndIfTimedOut(15) Then GoTo FunctionEnd
                                         End While
                                     Next
 
@@ -338,11 +318,7 @@ Public Class mOByDicInterface
 FunctionEnd:
                     Else
                         ' While no byte arrives, a pending query still ends after 15 seconds.
-                        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
-                            RaiseEvent ConnectionStatusChanged(False)
-                            strWorkingData = "TIMEOUT"
-                            booFoundEnd = True
-                        End If
+                        EndIfTimedOut(15)
                     End If
                 Else
                     ' A closed port ends any pending query with DISCONNECT.
@@ -358,11 +334,7 @@ FunctionEnd:
             Catch ex As Exception
                 ' A read that throws on every pass (the device gone while the port still reads as
                 ' open) still ends a pending query after 15 seconds.
-                If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
-                    RaiseEvent ConnectionStatusChanged(False)
-                    strWorkingData = "TIMEOUT"
-                    booFoundEnd = True
-                End If
+                EndIfTimedOut(15)
 
             End Try
 
@@ -376,6 +348,20 @@ FunctionEnd:
         COMPort = Nothing
 
     End Sub
+
+    ''' <summary>
+    ''' Ends a pending request as TIMEOUT once more than Seconds have passed since the last write,
+    ''' and reports the link down. True when it did.
+    ''' </summary>
+    Private Function EndIfTimedOut(Seconds As Integer) As Boolean
+        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > Seconds Then
+            RaiseEvent ConnectionStatusChanged(False)
+            strWorkingData = "TIMEOUT"
+            booFoundEnd = True
+            Return True
+        End If
+        Return False
+    End Function
 
     ''' <summary>
     ''' Closing first lets a changed port number or baud rate in _COM take effect. The name is "COM"
