@@ -33,6 +33,13 @@ Public Class ELMInterface
     Private WriteTime As Date
     Sub New()
         MyBase.New()
+        NewPortAndReadLoop()
+    End Sub
+    ''' <summary>
+    ''' A new port and a read loop not yet started, as a new driver has them and as Connect makes
+    ''' them again after a Disconnect.
+    ''' </summary>
+    Private Sub NewPortAndReadLoop()
         COMPort = New Charon.Communications.SerialConnection
         COMPort.LicenseKey = "XXXX XXXX XXXX"
         WorkingThread = New Thread(AddressOf SerialReadLoop)
@@ -43,9 +50,7 @@ Public Class ELMInterface
         If booGarlenoClosing Then
             If WorkingThread.IsAlive Then WorkingThread.Join()
             booGarlenoClosing = False
-            COMPort = New Charon.Communications.SerialConnection
-            COMPort.LicenseKey = "XXXX XXXX XXXX"
-            WorkingThread = New Thread(AddressOf SerialReadLoop)
+            NewPortAndReadLoop()
         End If
         InitializeCom()
         Return True

@@ -41,12 +41,21 @@ Public Class mOByDicInterface
 
     Public Sub New()
 
+        NewPortAndReader()
+
+    End Sub
+
+    ''' <summary>
+    ''' A new port and a reader not yet started, as a new driver has them and as Connect makes them
+    ''' again after a Disconnect.
+    ''' </summary>
+    Private Sub NewPortAndReader()
+
         COMPort = New SerialConnection
         COMPort.LicenseKey = "YOUR_LICENSE_KEY"
 
         ' The thread is started by InitializeCom, not here.
         WorkingThread = New Threading.Thread(AddressOf SerialReadLoop)
-
 
     End Sub
 
@@ -59,9 +68,7 @@ Public Class mOByDicInterface
         If booGarlenoClosing Then
             If WorkingThread.IsAlive Then WorkingThread.Join()
             booGarlenoClosing = False
-            COMPort = New SerialConnection
-            COMPort.LicenseKey = "YOUR_LICENSE_KEY"
-            WorkingThread = New Threading.Thread(AddressOf SerialReadLoop)
+            NewPortAndReader()
         End If
         InitializeCom()
 
