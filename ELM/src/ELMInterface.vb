@@ -33,13 +33,6 @@ Public Class ELMInterface
     Private WriteTime As Date
     Sub New()
         MyBase.New()
-        NewPortAndReadLoop()
-    End Sub
-    ''' <summary>
-    ''' A new port and a read loop not yet started, as a new driver has them and as Connect makes
-    ''' them again after a Disconnect.
-    ''' </summary>
-    Private Sub NewPortAndReadLoop()
         COMPort = New Charon.Communications.SerialConnection
         COMPort.LicenseKey = "XXXX XXXX XXXX"
         WorkingThread = New Thread(AddressOf SerialReadLoop)
@@ -50,7 +43,9 @@ Public Class ELMInterface
         If booGarlenoClosing Then
             If WorkingThread.IsAlive Then WorkingThread.Join()
             booGarlenoClosing = False
-            NewPortAndReadLoop()
+            COMPort = New Charon.Communications.SerialConnection
+            COMPort.LicenseKey = "XXXX XXXX XXXX"
+            WorkingThread = New Thread(AddressOf SerialReadLoop)
         End If
         InitializeCom()
         Return True
@@ -107,7 +102,12 @@ Public Class ELMInterface
                         ' after the last write with no prompt, the buffer becomes "TIMEOUT" and
                         ' the flag is set. That releases waiting callers, and IsBadResult then
                         ' rejects the reply.
-                        EndIfTimedOut(3)
+                        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
+                            ' Timeout occured
+                            RaiseEvent ConnectionStatusChanged(False)
+                            strWorkingData = "TIMEOUT"
+                            booFoundEnd = True
+                        End If
                     End If
                 Else
                     ' booDisconnected makes the "DISCONNECT" result and its event fire once per
@@ -120,7 +120,11 @@ Public Class ELMInterface
                     End If
                 End If
             Catch ex As Exception
-                EndIfTimedOut(3)
+                If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
+                    RaiseEvent ConnectionStatusChanged(False)
+                    strWorkingData = "TIMEOUT"
+                    booFoundEnd = True
+                End If
             End Try
         End While
         ' Disposes all serial events
@@ -130,17 +134,6 @@ Public Class ELMInterface
         COMPort.Dispose()
         ' After the loop ends, COMPort is Nothing.
         COMPort = Nothing
-    End Sub
-    ''' <summary>
-    ''' Ends a pending request as TIMEOUT once more than Seconds have passed since the last write,
-    ''' and reports the link down.
-    ''' </summary>
-    Private Sub EndIfTimedOut(ByVal Seconds As Integer)
-        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > Seconds Then
-            RaiseEvent ConnectionStatusChanged(False)
-            strWorkingData = "TIMEOUT"
-            booFoundEnd = True
-        End If
     End Sub
     Private Sub InitializeCom()
         Dim iCOMState As System.Threading.ThreadState

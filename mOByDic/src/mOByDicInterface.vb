@@ -41,21 +41,12 @@ Public Class mOByDicInterface
 
     Public Sub New()
 
-        NewPortAndReader()
-
-    End Sub
-
-    ''' <summary>
-    ''' A new port and a reader not yet started, as a new driver has them and as Connect makes them
-    ''' again after a Disconnect.
-    ''' </summary>
-    Private Sub NewPortAndReader()
-
         COMPort = New SerialConnection
         COMPort.LicenseKey = "YOUR_LICENSE_KEY"
 
         ' The thread is started by InitializeCom, not here.
         WorkingThread = New Threading.Thread(AddressOf SerialReadLoop)
+
 
     End Sub
 
@@ -68,7 +59,9 @@ Public Class mOByDicInterface
         If booGarlenoClosing Then
             If WorkingThread.IsAlive Then WorkingThread.Join()
             booGarlenoClosing = False
-            NewPortAndReader()
+            COMPort = New SerialConnection
+            COMPort.LicenseKey = "YOUR_LICENSE_KEY"
+            WorkingThread = New Threading.Thread(AddressOf SerialReadLoop)
         End If
         InitializeCom()
 
@@ -236,12 +229,22 @@ Public Class mOByDicInterface
                                     ' for the two bytes after 05, and 15 seconds for 02 frames and
                                     ' while idle. They only fire while a query is pending, and
                                     ' they report the link down through ConnectionStatusChanged.
-                                    If EndIfTimedOut(3) Then GoTo FunctionEnd
+                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
+                                        RaiseEvent ConnectionStatusChanged(False)
+                                        strWorkingData = "TIMEOUT"
+                                        booFoundEnd = True
+                                        GoTo FunctionEnd
+                                    End If
                                 Loop
                                 ReplyBytes(1) = -1
                                 Do Until ReplyBytes(1) <> -1
                                     ReplyBytes(1) = COMPort.ReadByte
-                                    If EndIfTimedOut(3) Then GoTo FunctionEnd
+                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 3 Then
+                                        RaiseEvent ConnectionStatusChanged(False)
+                                        strWorkingData = "TIMEOUT"
+                                        booFoundEnd = True
+                                        GoTo FunctionEnd
+                                    End If
                                 Loop
                                 ' For example, 05 followed by 12 34 gives strWorkingData "12 34".
                                 strWorkingData = ToHex(ReplyBytes(0))
@@ -256,7 +259,12 @@ Public Class mOByDicInterface
                                 NumberOfDataBytes = -1
                                 Do Until NumberOfDataBytes <> -1
                                     NumberOfDataBytes = COMPort.ReadByte
-                                    If EndIfTimedOut(15) Then GoTo FunctionEnd
+                                    If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
+                                        RaiseEvent ConnectionStatusChanged(False)
+                                        strWorkingData = "TIMEOUT"
+                                        booFoundEnd = True
+                                        GoTo FunctionEnd
+                                    End If
                                 Loop
 
                                 ' A length byte of 0 gives NO DATA, which IsBadResult treats as a
@@ -278,7 +286,12 @@ Public Class mOByDicInterface
                                         ReplyBytes(IntByte) = COMPort.ReadByte
                                         While ReplyBytes(IntByte) = -1
                                             ReplyBytes(IntByte) = COMPort.ReadByte
-                                            If EndIfTimedOut(15) Then GoTo FunctionEnd
+                                            If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
+                                                RaiseEvent ConnectionStatusChanged(False)
+                                                strWorkingData = "TIMEOUT"
+                                                booFoundEnd = True
+                                                GoTo FunctionEnd
+                                            End If
                                         End While
                                     Next
 
@@ -325,7 +338,11 @@ Public Class mOByDicInterface
 FunctionEnd:
                     Else
                         ' While no byte arrives, a pending query still ends after 15 seconds.
-                        EndIfTimedOut(15)
+                        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
+                            RaiseEvent ConnectionStatusChanged(False)
+                            strWorkingData = "TIMEOUT"
+                            booFoundEnd = True
+                        End If
                     End If
                 Else
                     ' A closed port ends any pending query with DISCONNECT.
@@ -341,7 +358,11 @@ FunctionEnd:
             Catch ex As Exception
                 ' A read that throws on every pass (the device gone while the port still reads as
                 ' open) still ends a pending query after 15 seconds.
-                EndIfTimedOut(15)
+                If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > 15 Then
+                    RaiseEvent ConnectionStatusChanged(False)
+                    strWorkingData = "TIMEOUT"
+                    booFoundEnd = True
+                End If
 
             End Try
 
@@ -355,20 +376,6 @@ FunctionEnd:
         COMPort = Nothing
 
     End Sub
-
-    ''' <summary>
-    ''' Ends a pending request as TIMEOUT once more than Seconds have passed since the last write,
-    ''' and reports the link down. True when it did.
-    ''' </summary>
-    Private Function EndIfTimedOut(Seconds As Integer) As Boolean
-        If booFoundEnd = False AndAlso DateDiff(DateInterval.Second, WriteTime, Now) > Seconds Then
-            RaiseEvent ConnectionStatusChanged(False)
-            strWorkingData = "TIMEOUT"
-            booFoundEnd = True
-            Return True
-        End If
-        Return False
-    End Function
 
     ''' <summary>
     ''' Closing first lets a changed port number or baud rate in _COM take effect. The name is "COM"
